@@ -1,0 +1,6 @@
+''' <summary>
+''' BtnTransfer closes this dialog, returning DialogResult.OK from ShowDialog; no handler needed.
+''' </summary>
+Public Class MsgLock
+
+End Class
