@@ -83,7 +83,7 @@ Public Class FrmInstall
                     End If
 
                     If ChkLaunch.Checked Then
-                        Dim launchpath = $"{InstallationFolder}\CALRENO.exe"
+                        Dim launchpath = Path.Combine(InstallationFolder, "CALRENO.exe")
                         If File.Exists(launchpath) Then
                             Process.Start(launchpath)
                         Else
@@ -376,6 +376,7 @@ Public Class FrmInstall
                 totalSize += file.Length
             Next
         Catch ex As UnauthorizedAccessException
+        Catch ex As IOException
         End Try
 
         Return totalSize

@@ -667,10 +667,10 @@ Dataset:
     Public Shared Function SearchForScore(IndicatorA As Short, ActivityA As Short) As Short
 
         For Each item In LLN4U.History
-            Dim IndicatorB As Short = item.Item(3)
-            Dim ActivityB As Short = item.Item(0)
-            Dim ScoreB As Short = item.Item(2)
-            If CType(item.Item(5), Short) = 3 Then
+            Dim IndicatorB As Short = item(3)
+            Dim ActivityB As Short = item(0)
+            Dim ScoreB As Short = item(2)
+            If CType(item(5), Short) = 3 Then
                 If IndicatorA = IndicatorB And ActivityA = ActivityB Then
                     Return ScoreB
                 End If
@@ -774,7 +774,7 @@ LineData:
 
                 Dim x As Double = My.Forms.Report.IndicatorToSkillInd(item(3)) * RectW + CenterX
                 Dim y As Double = THeight + RectH - (Report.LevelToY(item(2)) * RectH) - (RectH / 2)
-                Dim sco As Object = item.Item(1)
+                Dim sco As Object = item(1)
 
                 'get first points
                 If FirstPoint = False Then

@@ -505,7 +505,7 @@ Developed by Example Software House"
                                     ByVal docloc As String) As Document
         ' The temporary file is written into the output folder, so that folder must be writable.
         ' It is cleared first so a leftover file cannot be inserted in its place.
-        Dim tmpfilepath As String = Path.GetDirectoryName(docloc) & "\~tmpimgx.tmp"
+        Dim tmpfilepath As String = Path.Combine(Path.GetDirectoryName(docloc), "~tmpimgx.tmp")
         If File.Exists(tmpfilepath) Then File.Delete(tmpfilepath)
         ' Save with only a path does not take the format from the .tmp extension.
         img.Save(tmpfilepath)

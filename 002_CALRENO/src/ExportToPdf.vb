@@ -156,7 +156,7 @@ Public Class ExportToPdf
                     tx = "Did not do a speaking task."
                 Else
                     'append assessor notes
-                    tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes.Item(3)}"
+                    tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes(3)}"
                 End If
                 doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
             End If
@@ -168,7 +168,7 @@ Public Class ExportToPdf
                     tx = "Did not do a learning plan"
                 Else
                     'append assessor notes
-                    tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes.Item(1)}"
+                    tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes(1)}"
                 End If
                 doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
             End If
@@ -180,7 +180,7 @@ Public Class ExportToPdf
                     tx = "Did not do a writing task."
                 Else
                     'append assessor notes
-                    tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes.Item(2)}"
+                    tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes(2)}"
                 End If
                 doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
             End If
@@ -364,7 +364,7 @@ Public Class ExportToPdf
                 PicName = RemoveBadAsciiCharacters(PicName)
                 ' Topic images are searched before storyboard images, and the first match wins.
                 ' When no file matches, nothing is added for that piece.
-                For Each loc In picls
+                For Each loc As String In picls
                     Dim fullpath As String = $"{loc}{PicName}.png"
                     If IO.File.Exists(fullpath) Then
                         Dim PicBitMap As Bitmap = Bitmap.FromFile(fullpath)

@@ -69,7 +69,7 @@ Public Class FrmDebug
 
     Function SendCode(code As String) As String
         Try
-            Dim address = $"https://www.learning-provider.example/CALRENO/debug/debug.php?{code}"
+            Dim address = $"{My.Settings.BugReportAddress}?{code}"
             Dim content As String = ""
             Dim request As System.Net.WebRequest = WebRequest.Create(address)
             request.Proxy = Nothing 'for faster start on first request
@@ -91,7 +91,7 @@ Public Class FrmDebug
         End With
     End Sub
     Public Shared Sub TryToRestoreProgress()
-        If IO.File.Exists($"{Root}\autosave.lln") Then
+        If IO.File.Exists($"{FrmMenu.DataRoot}\autosave.lln") Then
             Try
                 RestoreProgress()
             Catch ex As Exception
@@ -102,7 +102,7 @@ Public Class FrmDebug
         End If
     End Sub
     Public Shared Sub RestoreProgress()
-        Dim location = $"{Root}\autosave.lln"
+        Dim location = $"{FrmMenu.DataRoot}\autosave.lln"
         ' LoadFile must run first so CandidateName and GuideName show the autosave's values.
         FrmMenu.LoadFile(location)
         FrmDebug.Close()

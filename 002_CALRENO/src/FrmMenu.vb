@@ -540,11 +540,11 @@ Public Class FrmMenu
 
 
     Public Function Enc(txt As String) As String
-        Return CopyProtection.EncryptText(txt, "<encryption-key>")
+        Return CopyProtection.EncryptText(txt, "HDrhdLpuSU")
     End Function
 
     Public Function Dec(txt As String) As String
-        Return CopyProtection.DecryptText(txt, "<encryption-key>")
+        Return CopyProtection.DecryptText(txt, "HDrhdLpuSU")
 
     End Function
 
@@ -1528,7 +1528,7 @@ Public Class FrmMenu
     ''' </summary>
     Public Async Sub CheckForUpdates()
         Try
-            Dim Fsh = Await Task.Run(Function() WebFunctions.FetchDataFromUrl("https://www.quarino.com/CALRENO/v3/LatestVersion.hwl"))
+            Dim Fsh = Await Task.Run(Function() WebFunctions.FetchDataFromUrl(My.Settings.LatestVersionAddress))
             Dim LatestVersion As String = Fsh
             If OfflineStorage.IsNewerVersion(LatestVersion, Version.Replace("B", "")) Then
                 With FrmUpdate

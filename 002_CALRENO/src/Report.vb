@@ -2048,7 +2048,7 @@ Public Class Report
     ''' and "found at index 0" look the same.
     ''' </summary>
     Public Function FindFirstSection3() As Short
-        For Loc = 0 To History.Count - 1
+        For Loc As Integer = 0 To History.Count - 1
             Dim IndSection As Object = History(Loc)(5)
             If IndSection = 3 Then
                 Return Loc

@@ -19,7 +19,7 @@ Public Class WebFunctions
             }
 
             Try
-                Dim response = client.UploadValues("https://www.learning-provider.example/CALRENO/v3/credits.php", "POST", data)
+                Dim response = client.UploadValues(My.Settings.CreditsAddress, "POST", data)
                 Return Encoding.UTF8.GetString(response)
             Catch ex As Exception
                 Return "{}"

@@ -96,7 +96,7 @@ Public Class Form1
         Using client As New HttpClient()
             Try
                 ' Define the URL of the file to download
-                Dim fileUrl As String = "https://downloads.example/CALRENO/updates/CALRENO.exe"
+                Dim fileUrl As String = My.Settings.UpdateAddress
                 ' Combine the path with the file name
                 Dim currentDirectory As String = AppDomain.CurrentDomain.BaseDirectory
                 Dim filePath As String = Path.Combine(currentDirectory, TemporaryFile)

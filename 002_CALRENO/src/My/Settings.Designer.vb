@@ -43,6 +43,33 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.learning-provider.example/CALRENO/v3/credits.php")>  _
+        Public ReadOnly Property CreditsAddress() As String
+            Get
+                Return CType(Me("CreditsAddress"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.learning-provider.example/CALRENO/debug/debug.php")>  _
+        Public ReadOnly Property BugReportAddress() As String
+            Get
+                Return CType(Me("BugReportAddress"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.quarino.com/CALRENO/v3/LatestVersion.hwl")>  _
+        Public ReadOnly Property LatestVersionAddress() As String
+            Get
+                Return CType(Me("LatestVersionAddress"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

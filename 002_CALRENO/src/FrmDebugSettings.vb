@@ -1,0 +1,6 @@
+''' <summary>
+''' Layout only. Its OK button returns DialogResult.OK.
+''' </summary>
+Public Class FrmDebugSettings
+
+End Class
