@@ -366,7 +366,7 @@ Public Class FrmBenchmarks
     End Function
 
     ''' <summary>
-    ''' Takes the first .crs file whose industry matches, ignoring case. Any file that throws is
+    ''' Takes the default .crs file of the industry, matched ignoring case. Any file that throws is
     ''' skipped and the search goes on. A missing or unparsable default element makes CBool throw,
     ''' so that file is skipped.
     ''' </summary>
@@ -380,7 +380,7 @@ Public Class FrmBenchmarks
                     Dim fn As String = doc.Descendants("name").ElementAt(0).Value
                     Dim ind As String = doc.Descendants("ind").ElementAt(0).Value
                     Dim def As Boolean = CBool(doc.Descendants("default").ElementAt(0).Value)
-                    If ind.ToLower = industry.ToLower Then
+                    If def And ind.ToLower = industry.ToLower Then
                         BenchmarkStr = SetBenchmarkStr2(file)
                         CourseName = fn
                         Exit For

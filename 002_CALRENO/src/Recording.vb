@@ -70,6 +70,7 @@ Module Recording
     Public Sub ClearForAssessment()
         Discard()
         StoredRecording = New Byte() {}
+        FrmMenu.InvalidateRecordingCache()
     End Sub
 
     Private Sub Discard()

@@ -72,9 +72,15 @@ Public Module Assessment
         Return Answer(Sub() Array.ForEach(msgs, Sub(m) Home.MainScreen.PostWebMessage(m)), User())
     End Function
 
-    ''' <summary>Fresh(), FrmMenu shown (its Load runs) or restarted, and 3 credits bought.</summary>
+    ''' <summary>Fresh(), FrmMenu shown (its Load runs) or restarted, 3 credits bought. Section 2's
+    ''' activities exist as code files, as installed content has them: 01 and 02 for every skill and level.</summary>
     Public Sub Start()
         Fresh()
+        Dim code = IO.Path.Combine(CStr(LLN4U.Root), "content", "section2", "code")
+        IO.Directory.CreateDirectory(code)
+        For Each f In From s In {"LRG", "RDG", "WTG", "OCM", "NUM", "DIG"}, l In "ab1234", n In {"01", "02"} Select $"{s}{l}{n}.js"
+            IO.File.WriteAllText(IO.Path.Combine(code, f), "")
+        Next
         If Home.Visible Then FrmMenu.RestartFromAway() Else Answer(Sub() Home.Show())
         Pay("paid-user", 5)
         Send("C")
@@ -82,6 +88,53 @@ Public Module Assessment
 
     Public Sub Begin()
         Start()
-        Send("00|Kim|Guide|1/1/2025||Construction|F")
+        Send("00|Kim|Guide|1/1/2025||Mining|F")
+    End Sub
+
+    ''' <summary>Begin(), then sections 1, 2 and 3 to the report page.</summary>
+    Public Sub WalkToReport()
+        Begin()
+        Section1()
+        Section2()
+        Section3()
+    End Sub
+
+    ''' <summary>Speaking (recording consented), learning plan, writing tasks 1 and 2.</summary>
+    Public Sub Section1()
+        Send("01", "029", "032|[l1!]Learn to weld[l2!]Take a course[l3!]Good with tools", "07Instructions/Step one/Step two", "08Email/Hi/Bye")
+    End Sub
+
+    Public Function Address() As String
+        Return Home.MainScreen.Source.ToString()
+    End Function
+
+    Public Function Click(button As Button) As List(Of String)
+        Return Answer(Sub() button.PerformClick(), User())
+    End Function
+
+    ''' <summary>Section 2 (begun with 061 unless under way) answered, passing levels a to 2 and failing
+    ''' 3 and 4, with Next until the route ends at the menu.</summary>
+    Public Sub Section2()
+        If Not Address.Contains("section2/") Then Send("061")
+        For k = 1 To 60
+            Dim m = Text.RegularExpressions.Regex.Match(Address, "([A-Z]{3})([ab1-4])(\d\d)")
+            If Not m.Success Then Exit For
+            Dim l = "ab1234".IndexOf(m.Groups(2).Value), skill = m.Groups(1).Value
+            Send($"1{m.Groups(3).Value}{If(l < 4, 1, 0)}{"671234"(l)}{ {1, 3, 5, 7, 9, 12}("LRGRDGWTGOCMNUMDIG".IndexOf(skill) \ 3):00}|answer|Practise {skill}|data")
+            Click(Home.BtnNext)
+        Next
+    End Sub
+
+    ''' <summary>The guides (each passed at its number's level: learning, writing, then speaking, a
+    ''' note on each summary page) with Next to the report page.</summary>
+    Public Sub Section3()
+        Send("3X", "3Y")
+        For k = 1 To 20
+            Dim m = Text.RegularExpressions.Regex.Match(Address, "js=(LRG|WTG|OCM)0(\d)")
+            If Not m.Success Then Exit For
+            Dim skill = m.Groups(1).Value, n = m.Groups(2).Value, i = "LWO".IndexOf(skill(0))
+            If n = "0" Then Send($"N{i + 1}Note on {skill}") Else Send($"30{n}1{Math.Min(CInt(n), 4)}{ {1, 5, 7}(i):00}|Guide answer|Practise {skill}|data")
+            Click(Home.BtnNext)
+        Next
     End Sub
 End Module
