@@ -127,7 +127,6 @@ Partial Class CreditRegistry
         '
         'CreditRegistry
         '
-        Me.AcceptButton = Me.BtnTransfer
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.NavajoWhite
