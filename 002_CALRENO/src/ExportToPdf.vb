@@ -367,7 +367,7 @@ Public Class ExportToPdf
                 For Each loc As String In picls
                     Dim fullpath As String = $"{loc}{PicName}.png"
                     If IO.File.Exists(fullpath) Then
-                        Dim PicBitMap As Bitmap = Bitmap.FromFile(fullpath)
+                        Dim PicBitMap As Bitmap = Bitmap.FromStream(IO.File.OpenRead(fullpath))
                         Dim TopicImage As Image = ConvertImage(PicBitMap)
                         ' "/" is floating-point division, so the aspect ratio is kept. For an 800
                         ' x 600 picture the ratio is 0.75, so on A4 it is shown 357 wide and about

@@ -3079,7 +3079,7 @@ Public Class Report
     Public Shared Function OverlayImage(BottomImage As Bitmap, HistInd As Short) As Bitmap
         'GET IMAGE PATH
         Dim ResultPasser As Boolean = History(HistInd)(1)
-        Dim CornerPath As Bitmap = Image.FromFile($"{LLN4U.Root}\content\section3\img\{GetCorrectionMark(ResultPasser)}.png")
+        Dim CornerPath As Bitmap = Image.FromStream(IO.File.OpenRead($"{LLN4U.Root}\content\section3\img\{GetCorrectionMark(ResultPasser)}.png"))
 
         Dim NewImage = New Bitmap(BottomImage.Width, BottomImage.Height)
         Dim NewImageW As Double
