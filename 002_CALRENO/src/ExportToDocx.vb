@@ -313,8 +313,8 @@ Developed by Example Software House"
                     AddText(FrmFont.Fonts(2), FrmFont.Sizes(2), True, False, segmt.Replace("b]", ""), document)
                 ElseIf segmt.StartsWith("h]") Then
                     AddText(FrmFont.Fonts(1), FrmFont.Sizes(1), False, False, segmt.Replace("h]", ""), document)
-                ElseIf segmt.StartsWith("m]") Then
-                    AddText(FrmFont.Fonts(2), FrmFont.Sizes(2), False, False, segmt.Replace("m]", ""), document)
+                ElseIf segmt.StartsWith("m]") OrElse segmt.StartsWith("r]") Then
+                    AddText(FrmFont.Fonts(2), FrmFont.Sizes(2), False, False, segmt.Substring(2), document)
                 ElseIf segmt.StartsWith("img:") Then
                     Dim imgName As String = segmt.Replace("img:", "").Replace("]", "")
                     imgName = RemoveBadAsciiCharacters(imgName)

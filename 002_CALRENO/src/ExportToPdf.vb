@@ -338,8 +338,8 @@ Public Class ExportToPdf
         ' line break.
         text = text.Replace(" \n ", "\n").Replace("\n", vbNewLine)
         ' Each piece is expected to start with a tag: "b]" for bold body, "h]" for a sub-heading,
-        ' "m]" for a comment, or "img:name]". Text before the first "[" and pieces with other tags
-        ' are dropped.
+        ' "m]" for a comment, "r]" for a response, or "img:name]". Text before the first "[" and
+        ' pieces with other tags are dropped.
         Dim items As String() = text.Split("[")
         prg.Maximum = items.Length + 1
         Dim picls As New List(Of String) From {
@@ -353,9 +353,9 @@ Public Class ExportToPdf
             ElseIf bit.StartsWith("h]") Then
                 'sub-heading
                 doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, bit.Replace("h]", "")))
-            ElseIf bit.StartsWith("m]") Then
-                'comment
-                doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, bit.Replace("m]", "")))
+            ElseIf bit.StartsWith("m]") OrElse bit.StartsWith("r]") Then
+                'comment, or the candidate's response
+                doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, bit.Substring(2)))
             ElseIf bit.StartsWith("img:") Then
                 'image
                 Dim PicName As String = bit.Replace("img:", "").Replace("]", "")

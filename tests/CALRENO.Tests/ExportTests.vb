@@ -77,7 +77,7 @@ Public Class ExportTests
             Assert.Contains(s, report)
         Next
         Dim writing = PdfText(Export("Writing Tasks", pdf, "writing.pdf"))
-        For Each s In {"Kim's Writing Tasks", "Candidate name: Kim", "Writing task 2", "Forklift topic", "Page 1"}
+        For Each s In {"Kim's Writing Tasks", "Candidate name: Kim", "Writing task 2", "Step one", "Forklift topic", "Page 1"}
             Assert.Contains(s, writing)
         Next
         Dim plan = PdfText(Export("Learning Plan", pdf, "plan.pdf"))
@@ -94,7 +94,7 @@ Public Class ExportTests
             Assert.Contains(s, report)
         Next
         Dim writing = DocxText(Export("Writing Tasks", docx, "writing.docx"))
-        For Each s In {"Kim's Writing TasksCALRENO|", "Writing task 2", "Forklift topic"}
+        For Each s In {"Kim's Writing TasksCALRENO|", "Writing task 2", "Step one", "Forklift topic"}
             Assert.Contains(s, writing)
         Next
         Dim plan = DocxText(Export("Learning Plan", docx, "plan.docx"))
