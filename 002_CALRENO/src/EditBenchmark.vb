@@ -72,7 +72,7 @@ Public Class EditBenchmark
             oXMLTable.Save(FilePath)
             ' The string "true" or "false" is converted to Boolean here.
             If isDefault Then
-                RemoveNeighbourDefaults(CbxInd.Text, FileName, $"{LLN4U.Root}\courses")
+                RemoveNeighbourDefaults(CbxInd.Text, FileName, $"{FrmMenu.DataRoot}\courses")
             End If
 
 

@@ -383,6 +383,7 @@ Public Class FrmBenchmarks
                     If def And ind.ToLower = industry.ToLower Then
                         BenchmarkStr = SetBenchmarkStr2(file)
                         CourseName = fn
+                        ImportBenchmarkSummary()
                         Exit For
                     End If
                 Catch ex As Exception

@@ -94,12 +94,13 @@ Public Class Report
     End Sub
 
     ''' <summary>
-    ''' Assigning Document makes the preview regenerate its pages. The paging state must be reset
+    ''' InvalidatePreview makes the preview regenerate its pages. The paging state must be reset
     ''' first, or generation would resume where the last run stopped.
     ''' </summary>
     Private Sub RefreshPrinting()
         ResetVariables()
         PrevReport.Document = DocReport
+        PrevReport.InvalidatePreview()
     End Sub
 
     ''' <summary>
@@ -114,6 +115,14 @@ Public Class Report
     Private Sub DocReport_PrintPage(sender As Object, e As PrintPageEventArgs) Handles DocReport.PrintPage
 
         Try
+            ' Mono's printer graphics place text in points but shapes in hundredths of an inch, and
+            ' keep their transform from page to page; points scaled to hundredths put both where
+            ' the preview has them.
+            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso TypeOf DocReport.PrintController Is StandardPrintController Then
+                e.Graphics.PageUnit = GraphicsUnit.Point
+                e.Graphics.Transform = New Matrix(0.72F, 0, 0, 0.72F, 0, 0)
+            End If
+            Dim PageTransform As Matrix = e.Graphics.Transform
             Dim FontBlk As Brush = Brushes.Black
             Dim PenBlk As Pen = Pens.Black
             Dim BrushWht As New SolidBrush(Color.FromArgb(&HFF, &HF7, &HF7, &HF7))
@@ -1830,12 +1839,12 @@ Public Class Report
                         For S As Int32 = 1 To GridX
                             With e.Graphics
                                 ' Moves the origin to the centre of each label cell below the map
-                                ' before rotating 45 degrees. ResetTransform is needed because
+                                ' before rotating 45 degrees. The page transform is put back because
                                 ' transforms build on each other on the Graphics object.
                                 .TranslateTransform(CurrentX + (BoxWt / 2), CurrentY + (BoxHt / 2))
                                 .RotateTransform(45)
                                 .DrawString($"{MapDetails8(S - 1)}", DescriptionFont, FontBlk, New PointF(CSng(-BoxWt / 2) + ActNumTitlebyHt, CSng(-BoxHt / 2) + ActNumTitlebyWd))
-                                .ResetTransform()
+                                .Transform = PageTransform
                             End With
 
                             CurrentX += BoxWt
@@ -2854,6 +2863,8 @@ Public Class Report
                 ' Page state lives in fields, and the preview will have left it at the end of the
                 ' report. It is reset here so printing starts again from page one.
                 ResetVariables() 'reset variables
+                ' The preview leaves its own controller on the document; printing needs the printer's.
+                DlgPrint.Document.PrintController = New StandardPrintController()
                 DlgPrint.Document.Print()
             End If
         Catch ex As Exception

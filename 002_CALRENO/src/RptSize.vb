@@ -8,7 +8,7 @@ Public Class RptSize
         Dim size As Integer = Array.IndexOf({BtnSml, BtnMed, BtnLrg}, sender) + 1
         With Settings
             ' The section boxes go first: their handlers overwrite the boxes that depend on them.
-            For Each chk In {.ChkS1, .ChkS2, .ChkS3, .ChkMap, .CheckSpkAct, .ChkLrgPlan, .ChkBrkSkillRec, .ChkRepAssCand, .ChkRepAssAss}
+            For Each chk In {.ChkS1, .ChkS2, .ChkS3, .ChkMap, .CheckSpkAct, .ChkLrgPlan, .ChkWtgTask, .ChkBrkSkillRec, .ChkRepAssCand, .ChkRepAssAss}
                 chk.Checked = size > 2
             Next
             For Each chk In {.ChkBrkSkill, .ChkBrkSkillOverview, .ChkBrkSkillSpiky, .ChkBrkInd, .ChkBrkIndOverview, .ChkBrkIndComments, .ChkBrkIndRef}

@@ -96,6 +96,7 @@ Public Class Settings
             ChkMap.Checked = ApplySetting(doc, "Reporting>Supplementary_material>Progress_maps")
             CheckSpkAct.Checked = ApplySetting(doc, "Reporting>Supplementary_material>Speaking_activities")
             ChkLrgPlan.Checked = ApplySetting(doc, "Reporting>Supplementary_material>Learning_plan")
+            ChkWtgTask.Checked = ApplySetting(doc, "Reporting>Supplementary_material>Writing_tasks")
             ChkBrkSkillRec.Checked = ApplySetting(doc, "Reporting>Supplementary_material>Recommendations")
 
             ChkRepAssCand.Checked = ApplySetting(doc, "Reporting>Screenshots>Candidate_activities")
@@ -237,6 +238,7 @@ Public Class Settings
                                     New XElement("Progress_maps", "True"),
                                     New XElement("Speaking_activities", "True"),
                                     New XElement("Learning_plan", "True"),
+                                    New XElement("Writing_tasks", "True"),
                                     New XElement("Recommendations", "True")
                                     ),
                                 New XElement("Screenshots",
