@@ -116,6 +116,22 @@ Public Class MenuTests
     End Sub
 
     <Fact>
+    Public Sub ReportBugInTheBugDialogReachesTheServer()
+        Begin()
+        Dim log = IO.Path.Combine(VendorServer.Server.DataDir, "bugreports.txt")
+        If IO.File.Exists(log) Then IO.File.Delete(log)
+        Dim seen = Answer(Sub() Home.MainScreen.PostWebMessage("0"),
+                          Function(f)
+                              If TypeOf f IsNot FrmDebug Then Return False
+                              CType(f, FrmDebug).BtnReport.PerformClick()
+                              f.Close()
+                              Return True
+                          End Function)
+        Assert.Equal({"FrmDebug", "MessageBoxForm"}, seen)
+        Assert.Contains("Error", IO.File.ReadAllText(log))
+    End Sub
+
+    <Fact>
     Public Sub OnTheReportPageR1R2AndR3OpenTheirWindows()
         Begin()
         Section1()
