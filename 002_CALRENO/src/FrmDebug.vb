@@ -30,7 +30,7 @@ Public Class FrmDebug
         Try
             ' Only the reply "text written" counts as sent. SendCode's error text falls through to
             ' the failure box.
-            If SendCode($"f={RandomStr(8)}&txt={CleanMessage(reportTxt)}") = "text written" Then
+            If SendCode($"f={RandomStr(8)}&txt={Uri.EscapeDataString(CleanMessage(reportTxt))}") = "text written" Then
                 MsgBox("Message sent", MsgBoxStyle.Information)
             Else
                 MsgBox("Could not send message", MsgBoxStyle.Critical)

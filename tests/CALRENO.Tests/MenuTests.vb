@@ -128,7 +128,7 @@ Public Class MenuTests
                               Return True
                           End Function)
         Assert.Equal({"FrmDebug", "MessageBoxForm"}, seen)
-        Assert.Contains("Error", IO.File.ReadAllText(log))
+        Assert.Matches("(?s)Error#3:_!.+msg:_'0'_History:", IO.File.ReadAllText(log))
     End Sub
 
     <Fact>
