@@ -135,6 +135,7 @@ Public Class CreditRegistry
             Dim NewCredits = FindCurrentCredits() + added
             If UpdateCreditInformation(NewCredits, Today.AddYears(1).ToString("yyyy-MM-dd")) Then
                 FrmMenu.Credits = NewCredits
+                FrmMenu.VersionCode = FindVersionCode()
                 DialogResult = DialogResult.OK
             Else
                 MsgBox("The credits left your account but could not be saved on this computer." & vbLf &

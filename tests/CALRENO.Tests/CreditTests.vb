@@ -32,6 +32,18 @@ Public Class CreditTests
     End Sub
 
     <Fact>
+    Public Sub FileSavedAfterTheFirstTransferCarriesTheRecordsCodeAndLoadsFree()
+        Begin()
+        Dim file = IO.Path.Combine(FrmMenu.DataRoot, "Kim.lln")
+        Assert.True(Home.SaveAssessment(file))
+        Using state = AssessmentState.Read(file)
+            Assert.Equal(CreditRegistry.FindVersionCode(), state.VersionCode)
+        End Using
+        Assert.Empty(Answer(Sub() Enumerable.Range(1, 6).ToList().ForEach(Sub(i) Home.LoadFile(file))))
+        Assert.Equal(2, CreditRegistry.FindCurrentCredits())
+    End Sub
+
+    <Fact>
     Public Sub ExpiredRecordIsRefused()
         Assert.True(CreditRegistry.UpdateCreditInformation(5, Today.AddDays(-1).ToString("yyyy-MM-dd")))
         Assert.Equal(0, CreditRegistry.FindCurrentCredits())
