@@ -99,9 +99,9 @@ Public Module Assessment
         Section3()
     End Sub
 
-    ''' <summary>Speaking (recording consented), learning plan, writing tasks 1 and 2.</summary>
+    ''' <summary>Speaking (recording consented), learning plan, writing tasks 1 (a line break in it, as the page sends one) and 2.</summary>
     Public Sub Section1()
-        Send("01", "029", "032|[l1!]Learn to weld[l2!]Take a course[l3!]Good with tools", "07Instructions/Step one/Step two", "08Email/Hi/Bye")
+        Send("01", "029", "032|[l1!]Learn to weld[l2!]Take a course[l3!]Good with tools", "07Instructions/Step one \n Step two", "08Email/Hi/Bye")
     End Sub
 
     Public Function Address() As String

@@ -89,6 +89,21 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub WithTheMapsOffSpeakingStaysAndWritingKeepsItsLineBreaks()
+        Assessment.WalkToReport()
+        Show(Function(s As RptSize) s.BtnLrg, Sub(r)
+                                       Global.CALRENO.My.MyProject.Forms.Settings.ChkMap.Checked = False
+                                       r.BtnContent.PerformClick()
+                                       Log.Clear()
+                                       r.PrevReport.Refresh()
+                                   End Sub)
+        Assert.Contains("MapHeadingSpk (", Log.Text)
+        Assert.DoesNotContain("MapSection1 (", Log.Text)
+        Assert.Contains("Step one" & vbNewLine & "Step two", Report.CleanWritingTask())
+        Assert.DoesNotContain("\n", Report.CleanWritingTask())
+    End Sub
+
+    <Fact>
     Public Sub PrintWritesThePreviewPagesToTheCupsPdfPrinter()
         Assessment.WalkToReport()
         Dim dir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
