@@ -206,6 +206,7 @@ Partial Class FrmFont
         '
         'BtnSave
         '
+        Me.BtnSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.BtnSave.Image = My.Resources.Resources.save
         Me.BtnSave.Location = New System.Drawing.Point(12, 214)
         Me.BtnSave.Name = "BtnSave"

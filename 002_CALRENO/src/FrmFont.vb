@@ -22,4 +22,17 @@ Public Class FrmFont
         Sizes(1) = Convert.ToByte(NumSize2.Value)
         Sizes(2) = Convert.ToByte(NumSize3.Value)
     End Sub
+
+    ''' <summary>
+    ''' Applies the choices and keeps them in config.cfg's Formatting group (taken from the settings
+    ''' template, which holds the fonts in use), read back by Settings.LoadSettings at start.
+    ''' </summary>
+    Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
+        BtnApply_Click(sender, e)
+        Dim path = $"{FrmMenu.DataRoot}\config.cfg"
+        Dim doc As XDocument = XDocument.Load(path)
+        doc.Descendants("Formatting").Remove()
+        doc.Descendants("Reporting").ElementAt(0).Add(Settings.BlankSettingDoc().Descendants("Formatting"))
+        doc.Save(path)
+    End Sub
 End Class

@@ -101,6 +101,12 @@ Public Class Settings
 
             ChkRepAssCand.Checked = ApplySetting(doc, "Reporting>Screenshots>Candidate_activities")
             ChkRepAssAss.Checked = ApplySetting(doc, "Reporting>Screenshots>Assessor_responses")
+
+            ' The report's fonts, saved by FrmFont; a file without them keeps FrmFont's own.
+            For Each fmt In doc.Descendants("Formatting")
+                FrmFont.Fonts = {fmt.<Heading1_font>.Value, fmt.<Heading2_font>.Value, fmt.<Standard_font>.Value}
+                FrmFont.Sizes = {fmt.<Heading1_size>.Value, fmt.<Heading2_size>.Value, fmt.<Standard_size>.Value}
+            Next
         Catch ex As Exception
             ' A file that exists but is not valid XML ends here, and no settings are applied.
             FrmDebug.FoundBug($"Error loading settings: {vbNewLine}{ex.Message}", "Go back to my last autosave", "")
@@ -155,7 +161,8 @@ Public Class Settings
 
     Public Sub MakeDefaultSettings()
         Dim path = $"{FrmMenu.DataRoot}\config.cfg"
-        ' Start from the all-True template, so any element no checkbox maps to is saved as True.
+        ' Start from the all-True template, so any element no checkbox maps to is saved as True
+        ' (the fonts as in use).
         Dim doc = BlankSettingDoc()
         Dim cat As String = "Assessment"
         CheckGroup(doc, GrpSkills, cat)
@@ -244,6 +251,14 @@ Public Class Settings
                                 New XElement("Screenshots",
                                     New XElement("Candidate_activities", "True"),
                             New XElement("Assessor_responses", "True")
+                                    ),
+                                New XElement("Formatting",
+                                    New XElement("Heading1_font", FrmFont.Fonts(0)),
+                                    New XElement("Heading1_size", FrmFont.Sizes(0)),
+                                    New XElement("Heading2_font", FrmFont.Fonts(1)),
+                                    New XElement("Heading2_size", FrmFont.Sizes(1)),
+                                    New XElement("Standard_font", FrmFont.Fonts(2)),
+                                    New XElement("Standard_size", FrmFont.Sizes(2))
                                     )
                             )
              ))

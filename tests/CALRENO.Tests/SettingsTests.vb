@@ -42,6 +42,35 @@ Public Class SettingsTests
         Assert.True(Forms.Settings.ChkLvl4.Checked)
     End Sub
 
+    ''' <summary>A new start: FrmFont's built-in fonts, then the settings read as the start reads them.</summary>
+    Private Function NewStart() As List(Of String)
+        FrmFont.Fonts = {"Arial", "Arial", "Arial"}
+        FrmFont.Sizes = {18, 16, 12}
+        Return Answer(Sub() FrmMenu.RestartFromAway())
+    End Function
+
+    <Fact>
+    Public Sub FontsSavedAsDefaultAreReadBackAtStartAndAFileWithoutThemKeepsTheBuiltInOnes()
+        Fresh()
+        NewStart()
+        Answer(Sub() Forms.FrmFont.ShowDialog(), Function(f)
+                                                     With CType(f, FrmFont)
+                                                         .CbxFont1.SelectedItem = "Verdana"
+                                                         .NumSize3.Value = 10
+                                                         .BtnSave.PerformClick()
+                                                     End With
+                                                     Return f.DialogResult = DialogResult.OK
+                                                 End Function)
+        Assert.Empty(NewStart())
+        Assert.Equal({"Verdana", "Arial", "Arial"}, FrmFont.Fonts)
+        Assert.Equal(New Byte() {18, 16, 10}, FrmFont.Sizes)
+        Dim doc = Forms.Settings.BlankSettingDoc()
+        doc.Descendants("Formatting").Remove()
+        doc.Save(IO.Path.Combine(FrmMenu.DataRoot, "config.cfg"))
+        Assert.Empty(NewStart())
+        Assert.Equal({"Arial", "Arial", "Arial"}, FrmFont.Fonts)
+    End Sub
+
     ''' <summary>Runs the update check the start runs, giving it time to fetch and answer.</summary>
     Private Function CheckForUpdates(latest As String, Optional reply As Func(Of Form, Boolean) = Nothing) As List(Of String)
         VendorServer.Server.Latest = latest
