@@ -3012,7 +3012,7 @@ Public Class Report
     ''' Joins "Type:" and "Purpose:" to the value on the next line, then strips the markup tags.
     ''' </summary>
     Public Shared Function CleanWritingTask() As String
-        Dim pc As String = WritingTask.Replace($"Type:{vbNewLine}", "Type: ").Replace($"Purpose:{vbNewLine}", "Purpose: ").Replace(" \n ", "\n").Replace("\n", vbNewLine)
+        Dim pc As String = WritingTask.Replace($"Type:{vbLf}", "Type: ").Replace($"Purpose:{vbLf}", "Purpose: ").Replace(" \n ", "\n").Replace("\n", vbNewLine)
         pc = pc.Replace("[h]", "")
         pc = pc.Replace("[b]", "")
         pc = pc.Replace("[r]", "")

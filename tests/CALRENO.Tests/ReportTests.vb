@@ -101,6 +101,8 @@ Public Class ReportTests
         Assert.DoesNotContain("MapSection1 (", Log.Text)
         Assert.Contains("Step one" & vbNewLine & "Step two", Report.CleanWritingTask())
         Assert.DoesNotContain("\n", Report.CleanWritingTask())
+        Assert.Contains("Type: Procedural" & vbLf & "Purpose: Explain instructions", Report.CleanWritingTask())
+        Assert.Contains("Type: Email" & vbLf & "Purpose: Email", Report.CleanWritingTask())
     End Sub
 
     <Fact>
