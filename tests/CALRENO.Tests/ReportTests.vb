@@ -99,10 +99,11 @@ Public Class ReportTests
                                    End Sub)
         Assert.Contains("MapHeadingSpk (", Log.Text)
         Assert.DoesNotContain("MapSection1 (", Log.Text)
-        Assert.Contains("Step one" & vbNewLine & "Step two", Report.CleanWritingTask())
-        Assert.DoesNotContain("\n", Report.CleanWritingTask())
-        Assert.Contains("Type: Procedural" & vbLf & "Purpose: Explain instructions", Report.CleanWritingTask())
-        Assert.Contains("Type: Email" & vbLf & "Purpose: Email", Report.CleanWritingTask())
+        Dim writing = Report.CleanWritingTask()
+        Assert.Contains("Step one" & vbNewLine & "Step two", writing)
+        Assert.DoesNotContain("\n", writing)
+        Assert.Contains("Type: Procedural" & vbLf & "Purpose: Explain instructions", writing)
+        Assert.Contains("Type: Email" & vbLf & "Purpose: Email", writing)
     End Sub
 
     <Fact>
