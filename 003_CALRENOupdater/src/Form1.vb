@@ -41,6 +41,7 @@ Public Class Form1
             End Try
             Process.Start(ParentEXE, "Updated")
             Application.Exit()
+            Return True
         Catch ex As Exception
             CurrentStatus = "Failed"
             StatusMessage = $"Error2: {ex.Message}"
@@ -50,6 +51,15 @@ Public Class Form1
 
     Public Function CopyNewExe() As Boolean
         Try
+            ' The download must be the installed program: same assembly name and key, and the same signer where the installed one is signed.
+            Dim Installed = Reflection.AssemblyName.GetAssemblyName(ParentEXE), Downloaded = Reflection.AssemblyName.GetAssemblyName(TempFileFullPath)
+            If Downloaded.Name <> Installed.Name OrElse Not Downloaded.GetPublicKeyToken().SequenceEqual(Installed.GetPublicKeyToken()) Then Throw New BadImageFormatException($"The download is not {Installed.Name}.")
+            Dim Signer As String = ""
+            Try
+                Signer = X509Certificate.CreateFromSignedFile(ParentEXE).Subject
+            Catch ex As Security.Cryptography.CryptographicException
+            End Try
+            If Signer <> "" AndAlso X509Certificate.CreateFromSignedFile(TempFileFullPath).Subject <> Signer Then Throw New BadImageFormatException($"The download is not signed by {Signer}.")
             File.Copy(TempFileFullPath, ParentEXE, True)
             CurrentStatus = "Installed"
             StatusMessage = "Installation successful. Opening new version."

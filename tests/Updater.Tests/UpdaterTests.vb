@@ -1,4 +1,5 @@
-' The updater against the vendor server stand-in on 127.0.0.1: download and replace, no argument, failed download.
+' The updater against the vendor server stand-in on 127.0.0.1: download and replace, no argument, failed download,
+' a download that is not the program.
 Public Class UpdaterTests
     Implements IDisposable
     ReadOnly Bin As String = AppDomain.CurrentDomain.BaseDirectory
@@ -6,9 +7,11 @@ Public Class UpdaterTests
     ReadOnly Server As Net.HttpListener = VendorServer.Server.Start(Port)
     ReadOnly Dir As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
     ReadOnly Copy As String = IO.Path.Combine(Dir, "CALRENO.exe")
+    ' The installed copy: the same program as the new build, but not the same file.
+    ReadOnly OldBuild As Byte() = IO.File.ReadAllBytes(IO.Path.Combine(Bin, "NewBuild.exe")).Concat(Text.Encoding.ASCII.GetBytes("old build")).ToArray()
 
     Sub New()
-        IO.File.WriteAllText(Copy, "old build")
+        IO.File.WriteAllBytes(Copy, OldBuild)
     End Sub
 
     Shared Function FreePort() As Integer
@@ -46,9 +49,7 @@ Public Class UpdaterTests
     End Sub
 
     ' In the test's own process, so the error on the form can be read; the field stands for the argument.
-    <Fact>
-    Sub FailedDownloadShowsTheErrorAndLeavesTheFile()
-        VendorServer.Server.ExeFile = ""
+    Function UpdateInProcess() As String
         Dim updater = GetType(CALRENO_updater.Form1).Assembly
         CType(updater.GetType("CALRENO_updater.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.SettingsBase)("UpdateAddress") = $"http://127.0.0.1:{Port}/CALRENO/updates/CALRENO.exe"
         Using f As New CALRENO_updater.Form1
@@ -58,9 +59,24 @@ Public Class UpdaterTests
             Do Until status.Text.StartsWith("Error") OrElse Now > until
                 Application.DoEvents()
             Loop
-            Assert.Equal("Error downloading file: Response status code does not indicate success: 404 (Not Found).", status.Text)
+            Return status.Text
         End Using
-        Assert.Equal("old build", IO.File.ReadAllText(Copy))
+    End Function
+
+    <Fact>
+    Sub FailedDownloadShowsTheErrorAndLeavesTheFile()
+        VendorServer.Server.ExeFile = ""
+        Assert.Equal("Error downloading file: Response status code does not indicate success: 404 (Not Found).", UpdateInProcess())
+        Assert.Equal(OldBuild, IO.File.ReadAllBytes(Copy))
+    End Sub
+
+    ' A page served in place of the program is refused before the copy: the installed copy stays, nothing is started.
+    <Fact>
+    Sub DownloadThatIsNotTheProgramShowsTheErrorAndLeavesTheFile()
+        VendorServer.Server.ExeFile = IO.Path.Combine(Dir, "page.html")
+        IO.File.WriteAllText(VendorServer.Server.ExeFile, "<html>Service unavailable</html>")
+        Assert.StartsWith("Error1: ", UpdateInProcess())
+        Assert.Equal(OldBuild, IO.File.ReadAllBytes(Copy))
     End Sub
 
     Sub Dispose() Implements IDisposable.Dispose
