@@ -282,8 +282,9 @@ Public Class FrmInstall
     Private Sub BtnPath_Click(sender As Object, e As EventArgs) Handles BtnPath.Click
         DlgLoc.SelectedPath = BtnPath.Text
         If DlgLoc.ShowDialog() = DialogResult.OK Then
-            ' Updating the field makes the worker and the timer use the chosen folder.
-            InstallationFolder = DlgLoc.SelectedPath
+            ' Updating the field makes the worker and the timer use the chosen folder. The install deletes
+            ' that folder first, so a folder that is not a CALRENO install gets CALRENO in a subfolder.
+            InstallationFolder = If(File.Exists(Path.Combine(DlgLoc.SelectedPath, "CALRENO.exe")), DlgLoc.SelectedPath, Path.Combine(DlgLoc.SelectedPath, "CALRENO"))
             BtnPath.Text = InstallationFolder
         End If
     End Sub

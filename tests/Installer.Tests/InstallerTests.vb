@@ -46,6 +46,23 @@ Public Class InstallerTests
         Assert.Equal("mine", File.ReadAllText(settings))
     End Sub
 
+    ' The user picks a folder of their own with the path button, OK in the folder dialog: CALRENO goes into
+    ' a subfolder of it. DoEvents takes first the quit that an earlier test's Exit may leave, which would end the dialog.
+    <Fact>
+    Sub PickedFolderKeepsItsOtherFiles()
+        Dim picked = Directory.CreateDirectory(Path.Combine(Root, "documents")).FullName
+        File.WriteAllText(Path.Combine(picked, "letter.txt"), "mine")
+        Dim f = Wizard(picked), ok As New Timer With {.Interval = 500}
+        AddHandler ok.Tick, Sub() Application.OpenForms.Cast(Of Form).Last().AcceptButton.PerformClick()
+        ok.Start()
+        Application.DoEvents()
+        f.BtnPath.PerformClick()
+        ok.Dispose()
+        Install(f).Close()
+        Assert.Equal("mine", File.ReadAllText(Path.Combine(picked, "letter.txt")))
+        Assert.True(File.Exists(Path.Combine(picked, "CALRENO", "CALRENO.exe")))
+    End Sub
+
     <Fact>
     Sub LastPageWritesTheDesktopShortcut()
         Dim f = Install(Wizard(App))
