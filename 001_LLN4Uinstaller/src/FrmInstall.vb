@@ -283,8 +283,8 @@ Public Class FrmInstall
         DlgLoc.SelectedPath = BtnPath.Text
         If DlgLoc.ShowDialog() = DialogResult.OK Then
             ' Updating the field makes the worker and the timer use the chosen folder. The install deletes
-            ' that folder first, so a folder that is not a CALRENO install gets CALRENO in a subfolder.
-            InstallationFolder = If(File.Exists(Path.Combine(DlgLoc.SelectedPath, "CALRENO.exe")), DlgLoc.SelectedPath, Path.Combine(DlgLoc.SelectedPath, "CALRENO"))
+            ' that folder first, so an existing folder that is not a CALRENO install gets CALRENO in a subfolder.
+            InstallationFolder = If(Directory.Exists(DlgLoc.SelectedPath) AndAlso Not File.Exists(Path.Combine(DlgLoc.SelectedPath, "CALRENO.exe")), Path.Combine(DlgLoc.SelectedPath, "CALRENO"), DlgLoc.SelectedPath)
             BtnPath.Text = InstallationFolder
         End If
     End Sub
