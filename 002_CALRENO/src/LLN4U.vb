@@ -983,8 +983,8 @@ Class LLN4U
         If Highest > 0 Then
             Return Highest
         End If
-        ' Fallback to section 2 writing entries. Any level 0 entry gives -3, and only levels below
-        ' the current Highest replace it.
+        ' Fallback to section 2 writing entries. Any level 0 entry gives -3; the first level, then
+        ' only levels below the current Highest, replace it.
         For Each act() As Object In History
             Dim Indicator As Short = act(3)
             Dim level As Short = act(2)
@@ -992,7 +992,7 @@ Class LLN4U
             If mode = 2 And Indicator = 5 Then
                 attempted = True
                 If level = 0 Then Return -3
-                If level < Highest Then
+                If level < Highest Or Highest = 0 Then
                     Highest = level
                 End If
             End If
@@ -1472,10 +1472,11 @@ Class LLN4U
     ''' <param name="SkillHasChanged"></param>
     ''' <returns></returns>
     Public Shared Function FindNextAvailableFile(FileName As String, dir As Short, SkillHasChanged As Boolean) As String
-        ' Skill comes from the first three characters and level from the fourth; the activity
+        ' Skill comes from the first three characters and the level from those before the two
+        ' activity digits ("a", "b", "1" to "4" or "-3"), held internally (-2, -1); the activity
         ' always restarts at 1.
         Dim Skill As Short = ShortSkillToNumber($"{FileName(0)}{FileName(1)}{FileName(2)}")
-        Dim Level As Integer = Integer.Parse(FileName(3))
+        Dim Level As Integer = AdjustLevel(Integer.Parse(FileName.Substring(3, FileName.Length - 5).Replace("a", "6").Replace("b", "7")))
         Dim Activity As Integer = 1
         Dim SkillTxt As String = "Finished"
         If SkillHasChanged Then
@@ -1488,13 +1489,16 @@ Class LLN4U
             While HasTargetLevelReached = False Or HasBaseLevelReached = False
                 Select Case d
                     Case 0
+                        ' The next enabled skill is searched afresh, climbing first.
                         HasTargetLevelReached = False
                         HasBaseLevelReached = False
-                        Skill += 1
                         SkillTxt = NextSkill(Skill)
+                        If SkillTxt = "Finished" Then Return SkillTxt
+                        Skill = FindNextValidSkill(Skill)
+                        d = 1
                     Case 1
 
-                        Level = UpLevel(Level, True)
+                        Level = UpLevel(Level, False)
                         If Level > MaximumLevel(Skill) Then
                             HasTargetLevelReached = True
                             If HasBaseLevelReached = True Then
@@ -1507,8 +1511,9 @@ Class LLN4U
 
                         End If
                     Case -1
-                        Level = DownLevel(Level, True)
-                        If Level = MinimumLevel() Then
+                        Level = DownLevel(Level, False)
+                        ' -3 (nothing lower) also ends the descent.
+                        If Level <= MinimumLevel() Then
                             HasBaseLevelReached = True
                             If HasTargetLevelReached = True Then
                                 d = 0
@@ -1518,7 +1523,7 @@ Class LLN4U
                         End If
                 End Select
                 Dim shortskill As String = ShortenSkill(SkillToText(Skill))
-                Dim ActivityLevel As String = ConvertLevel(Level)
+                Dim ActivityLevel As String = ConvertLevelInt(Level)
                 Dim ActivityNum As String = ConvertActivity(Activity)
                 Dim ActivityFileName As String = $"{shortskill}{ActivityLevel}{ActivityNum}"
                 Dim ActivityLocation As String = $"{Root}\content\section2\code\{ActivityFileName}.js"
@@ -1557,7 +1562,7 @@ Class LLN4U
         If SkillTxt = "Finished" Then
             Return SkillTxt
         End If
-        Return $"{ShortenSkill(SkillTxt)}{ConvertLevel(Level)}{ConvertActivity(Activity)}"
+        Return $"{ShortenSkill(SkillTxt)}{ConvertLevelInt(Level)}{ConvertActivity(Activity)}"
     End Function
 
     ''' <summary>

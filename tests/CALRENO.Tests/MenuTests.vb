@@ -58,6 +58,21 @@ Public Class MenuTests
         Assert.Equal(Site & "main/menu/menu.html?s1=1&s2=0&s3=1&g=F", Address)
         Assert.False(Home.BtnNext.Enabled Or Home.BtnBack.Enabled)
         Assert.Equal("History:11,35,25,25,27,27,37,29,29,39,212,212,312,", LLN4U.SummariseHistory())
+        Send("3X", "3Y")
+        Assert.Contains("js=RPT&sc=0|0|0|0|0|2|0|0|0|2|0|0|2|0&", Address)
+    End Sub
+
+    <Fact>
+    Public Sub Section2GoesOnPastAMissingPreLevelActivity()
+        Begin()
+        IO.File.Delete(IO.Path.Combine(CStr(LLN4U.Root), "content", "section2", "code", "RDGb01.js"))
+        Send("061", "1010101|answer|Practise|data")
+        Click(Home.BtnNext)
+        Send("1011701|answer|Practise|data")
+        Click(Home.BtnNext)
+        Send("1021701|answer|Practise|data")
+        Assert.Empty(Click(Home.BtnNext))
+        Assert.Equal(Site & "section2/section2.html?js=RDGa01&name=Kim&industry=Mining&explain=some", Address)
     End Sub
 
     <Fact>
