@@ -76,7 +76,6 @@ Partial Class FrmDebug
         'BtnBack
         '
         Me.BtnBack.BackColor = System.Drawing.Color.FromArgb(CType(CType(194, Byte), Integer), CType(CType(68, Byte), Integer), CType(CType(51, Byte), Integer))
-        Me.BtnBack.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.BtnBack.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.BtnBack.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.BtnBack.ForeColor = System.Drawing.Color.White

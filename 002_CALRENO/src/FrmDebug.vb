@@ -23,6 +23,8 @@ Public Class FrmDebug
                 .TxtBug.Text = AlternateTxt
             End If
             .ShowDialog()
+            ' Disposed, so the next call gets a fresh form with the designer's text.
+            .Dispose()
         End With
     End Sub
 
@@ -118,8 +120,8 @@ Public Class FrmDebug
     End Sub
 
     ''' <summary>
-    ''' The designer gives this button DialogResult OK, so other texts such as "Continue" just close
-    ''' the dialog.
+    ''' Other texts such as "Continue" just close the dialog. A restore closes it itself, and one
+    ''' that fails leaves it open with the reason and "Exit application".
     ''' </summary>
     Private Sub BtnBack_Click(sender As Button, e As EventArgs) Handles BtnBack.Click
         Select Case sender.Text
@@ -127,6 +129,8 @@ Public Class FrmDebug
                 TryToRestoreProgress()
             Case "Exit application"
                 Application.Exit()
+            Case Else
+                Close()
         End Select
     End Sub
 End Class

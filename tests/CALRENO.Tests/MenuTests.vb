@@ -125,7 +125,15 @@ Public Class MenuTests
     Public Sub ShortOrUnreadableMessagesEndInTheBugDialog()
         Begin()
         For Each m In {"", "0", "02", "03x", "WZ"}
-            Assert.Equal({"FrmDebug"}, Send(m))
+            Dim text = ""
+            Assert.Equal({"FrmDebug"}, Answer(Sub() Home.MainScreen.PostWebMessage(m),
+                                              Function(f)
+                                                  text = CType(f, FrmDebug).TxtBug.Text
+                                                  CType(f, FrmDebug).BtnShowme.PerformClick()
+                                                  f.Close()
+                                                  Return True
+                                              End Function))
+            Assert.StartsWith("Whoops", text)
             Assert.StartsWith("Error#3: ", FrmDebug.reportSml)
         Next
     End Sub

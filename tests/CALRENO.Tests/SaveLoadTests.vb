@@ -73,6 +73,23 @@ Public Class SaveLoadTests
     End Sub
 
     <Fact>
+    Public Sub BugDialogWithoutAnAutosaveSaysSoAndOffersToExit()
+        Begin()
+        Dim text = ""
+        Dim seen = Answer(Sub() Home.MainScreen.PostWebMessage("0"),
+                          Function(f)
+                              If TypeOf f IsNot FrmDebug Then Return False
+                              With CType(f, FrmDebug)
+                                  If text = "" Then .BtnBack.PerformClick() Else f.Close()
+                                  text = $"{ .TxtBug.Text}|{ .BtnBack.Text}"
+                              End With
+                              Return True
+                          End Function)
+        Assert.Equal({"FrmDebug", "FrmDebug"}, seen)
+        Assert.Equal("I'm sorry, but I'm unable to locate the autosave file.|Exit application", text)
+    End Sub
+
+    <Fact>
     Public Sub FileThatIsNotAnAssessmentShowsFrmDebugLoad()
         Start()
         Dim file = IO.Path.Combine(FrmMenu.DataRoot, "notes.lln"), page = Address()
