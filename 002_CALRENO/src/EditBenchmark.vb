@@ -58,10 +58,10 @@ Public Class EditBenchmark
             Root.Add(New XElement("num", CbxNum.Text))
             Root.Add(New XElement("dig", CbxDig.Text))
 
-            If Text <> "New course" And PreviousCourse <> "" Then
-                'If renaming, an extra previous file is being created unless the previous file is deleted 
-                IO.File.Delete(PreviousCourse)
-            ElseIf File.Exists(FilePath) Then
+            Dim Editing As Boolean = Text <> "New course" And PreviousCourse <> ""
+            ' A changed code or name saves to another file: a rename.
+            Dim Renamed As Boolean = Editing AndAlso String.Compare(Path.GetFullPath(PreviousCourse), Path.GetFullPath(FilePath), True) <> 0
+            If (Renamed Or Not Editing) And File.Exists(FilePath) Then
                 'if an unrelated course already exists
                 If MsgBox("That course already exists. Overwrite?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     File.Delete(FilePath)
@@ -70,6 +70,10 @@ Public Class EditBenchmark
                 End If
             End If
             oXMLTable.Save(FilePath)
+            If Renamed Then
+                'If renaming, the previous file is deleted once the new one is saved, else an extra file stays
+                IO.File.Delete(PreviousCourse)
+            End If
             ' The string "true" or "false" is converted to Boolean here.
             If isDefault Then
                 RemoveNeighbourDefaults(CbxInd.Text, FileName, $"{FrmMenu.DataRoot}\courses")
@@ -84,7 +88,7 @@ Public Class EditBenchmark
     Sub RemoveNeighbourDefaults(industry, exclude, folderpath)
         'If the course is recorded as default, any other default courses within that industry must be made non-default
         For Each filePath In Directory.GetFiles(folderpath)
-            If filePath.EndsWith(".crs") And Not filePath.EndsWith($"{exclude}.crs") Then
+            If filePath.EndsWith(".crs") And String.Compare(Path.GetFileName(filePath), $"{exclude}.crs", True) <> 0 Then
                 Dim xdoc As XDocument = XDocument.Load(filePath)
                 ' A file without a default or ind element makes ElementAt(0) throw, and that file
                 ' is skipped.

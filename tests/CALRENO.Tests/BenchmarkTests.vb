@@ -62,6 +62,24 @@ Public Class BenchmarkTests
     End Sub
 
     <Fact>
+    Public Sub RenamingACourseToAnotherAsksBeforeOverwritingIt()
+        Begin()
+        Dim seen = Benchmarks("R3",
+            Sub(b)
+                b.TrBenchmark.SelectedNode = b.TrBenchmark.Nodes(3)
+                b.BtnAdd.PerformClick()
+                b.BtnAdd.PerformClick()
+                b.TrBenchmark.SelectedNode = Node(b, "MIN2")
+                b.BtnEdit.PerformClick()
+                b.Close()
+            End Sub,
+            {"MIN1", "Drilling", "No", "Level 2"}, {"MIN2", "Processing", "No", "Level 3"}, {"MIN1", "Processing", "No", "Level 4"})
+        Assert.Equal({"FrmBenchmarks", "EditBenchmark", "EditBenchmark", "EditBenchmark", "MessageBoxForm"}, seen)
+        Assert.Equal({"MIN1.crs"}, IO.Directory.GetFiles(IO.Path.Combine(FrmMenu.DataRoot, "courses")).Select(AddressOf IO.Path.GetFileName))
+        Assert.Equal("Level 4", Course("MIN1").<ocm>.Value)
+    End Sub
+
+    <Fact>
     Public Sub BeginningTakesTheIndustrysDefaultCourse()
         Start()
         Benchmarks("R3",
