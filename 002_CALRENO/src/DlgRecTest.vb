@@ -14,6 +14,7 @@ Public Class DlgRecTest
                     FinishAndPlay()
             End Select
         Catch ex As Exception
+            Timer.Stop()
             LblRec.Text = "Press to record"
             BtnRec.Text = "Record"
             MsgBox(ex.Message(), MsgBoxStyle.Exclamation, "Error")
@@ -50,6 +51,9 @@ Public Class DlgRecTest
 
     Private Sub DlgRecTest_Load(sender As Object, e As EventArgs) Handles Me.Closing
         Timer.Stop()
+        ' The form is shown again as it is, so it is reset for the next opening.
+        LblRec.Text = "Press to record"
+        BtnRec.Text = "Record"
         Try
             StopRecording()
         Catch ex As Exception

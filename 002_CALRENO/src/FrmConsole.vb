@@ -29,7 +29,7 @@ Public Class FrmConsole
 
                 ' CountInt starts at 1, so screenshot file names match the activity numbers in the
                 ' text file.
-                Screenshot.Save(IO.Path.Combine(Path, $"Activity {CountInt}.bmp"))
+                Screenshot?.Save(IO.Path.Combine(Path, $"Activity {CountInt}.bmp"))
                 CountInt += 1
             Next
 

@@ -438,7 +438,9 @@ Public Class FrmMenu
             ctrl.X = Location.X + 8 + PnlWhole.Location.X + MainScreen.Location.X
             ctrl.Y = Location.Y + 32 + PnlWhole.Location.Y + MainScreen.Location.Y
             Dim bmp As New Bitmap(ctrl.Width, ctrl.Height, Imaging.PixelFormat.Format32bppArgb)
-            Graphics.FromImage(bmp).CopyFromScreen(ctrl.X, ctrl.Y, 0, 0, ctrl.Size, CopyPixelOperation.SourceCopy)
+            Using g = Graphics.FromImage(bmp)
+                g.CopyFromScreen(ctrl.X, ctrl.Y, 0, 0, ctrl.Size, CopyPixelOperation.SourceCopy)
+            End Using
             Return bmp
         Catch ex As Exception
             FrmDebug.FoundBug("Error#5: " & vbNewLine & ex.Message, "Go back to my last autosave", "")
