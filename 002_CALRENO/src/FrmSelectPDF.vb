@@ -20,7 +20,7 @@ Public Class FrmSelectPdf
         ' The dialog closes before printing starts, so any failure is reported after it has gone.
         Me.Close()
         Try
-            Report.DocReport.PrinterSettings.PrinterName = PrintSettings.CbxPrinter.Text
+            Report.DocReport.PrinterSettings.PrinterName = Me.CbxPrinter.Text
             Report.DocReport.Print()
         Catch ex As Exception
             ' Any exception from setting the printer name or printing ends up here.

@@ -110,4 +110,27 @@ Public Class ExportTests
         Assert.True(wav.Length > 44)
         Assert.Equal(Recording.StoredRecording, wav)
     End Sub
+
+    <Fact>
+    Public Sub PdfExporterPickedInItsDialogIsThePrinterUsed()
+        ' The report's print shows FrmPrinter when no PDF printer it knows is installed, as here.
+        Dim printer = ""
+        Answer(Sub() Assessment.Home.MainScreen.PostWebMessage("R1"),
+            Function(f)
+                If TypeOf f Is Report Then
+                    Global.CALRENO.My.MyProject.Forms.FrmPrinter.ShowDialog()
+                    printer = CType(f, Report).DocReport.PrinterSettings.PrinterName
+                    f.Close()
+                ElseIf TypeOf f Is FrmPrinter Then
+                    CType(f, FrmPrinter).BtnAlready.PerformClick()
+                ElseIf TypeOf f Is FrmSelectPdf Then
+                    CType(f, FrmSelectPdf).CbxPrinter.SelectedItem = "PDF"
+                    CType(f, FrmSelectPdf).BtnPrint.PerformClick()
+                Else
+                    Return False
+                End If
+                Return True
+            End Function)
+        Assert.Equal("PDF", printer)
+    End Sub
 End Class
