@@ -405,13 +405,13 @@ Developed by Example Software House"
     End Sub
 
     ''' <summary>
-    ''' Drops only LF (10) and space (32). Every other character, including tabs and CR, is kept.
+    ''' Drops only LF (10), CR (13) and space (32). Every other character, including tabs, is kept.
     ''' </summary>
     Public Shared Function RemoveBadAsciiCharacters(ByVal input As String) As String
         Dim reply As String = ""
         For Each c In input
             Select Case Asc(c)
-                Case 10
+                Case 10, 13
                     Continue For
                 Case 32
                     Continue For

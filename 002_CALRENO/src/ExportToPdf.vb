@@ -359,7 +359,7 @@ Public Class ExportToPdf
             ElseIf bit.StartsWith("img:") Then
                 'image
                 Dim PicName As String = bit.Replace("img:", "").Replace("]", "")
-                ' Only line feeds and spaces are removed, so the rest of the name must match the
+                ' Only line breaks and spaces are removed, so the rest of the name must match the
                 ' file name exactly.
                 PicName = RemoveBadAsciiCharacters(PicName)
                 ' Topic images are searched before storyboard images, and the first match wins.
@@ -394,14 +394,14 @@ Public Class ExportToPdf
         doc.Close()
     End Sub
     ''' <summary>
-    ''' Drops character codes 10 and 32 and keeps everything else unchanged. An empty input gives an
-    ''' empty result.
+    ''' Drops character codes 10, 13 and 32 and keeps everything else unchanged. An empty input
+    ''' gives an empty result.
     ''' </summary>
     Public Shared Function RemoveBadAsciiCharacters(input As String) As String
         Dim output As String = ""
         For Each ch In input
             Select Case Asc(ch)
-                Case Is = 10 'line breaks
+                Case Is = 10, Is = 13 'line breaks
                 Case Is = 32 'spaces
                 Case Else
                     output &= ch

@@ -16,10 +16,10 @@ Public Class ExportTests
             End Using
         Next
         IO.Directory.CreateDirectory(Folder)
-        ' The first activity of section 2 hands over writing with a topic picture, as writing pages do.
+        ' The first activity of section 2 hands over writing with a topic picture and a line break after it.
         Assessment.Begin()
         Assessment.Section1()
-        Assessment.Send("061", "1011301|answer|Practise LRG|data|[h]Forklift topic[img:forklift]")
+        Assessment.Send("061", "1011301|answer|Practise LRG|data|[h]Forklift topic[img:forklift] \n [h]Forklift safety")
         Assessment.Click(Assessment.Home.BtnNext)
         Assessment.Section2()
         Assessment.Section3()
@@ -63,6 +63,13 @@ Public Class ExportTests
         End Using
     End Function
 
+    ''' <summary>The list of pictures in a PDF, one line each with its width and height.</summary>
+    Private Shared Function PdfImages(file As String) As String
+        Using p = Process.Start(New ProcessStartInfo("pdfimages", $"-list ""{file}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return p.StandardOutput.ReadToEnd()
+        End Using
+    End Function
+
     Private Shared Function DocxText(file As String) As String
         Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(file, False)
             Return d.MainDocumentPart.HeaderParts.Single().Header.InnerText & "|" & d.MainDocumentPart.Document.Body.InnerText
@@ -80,6 +87,7 @@ Public Class ExportTests
         For Each s In {"Kim's Writing Tasks", "Candidate name: Kim", "Writing task 2", "Step one", "Forklift topic", "Page 1"}
             Assert.Contains(s, writing)
         Next
+        Assert.Matches("image +40 +30 ", PdfImages(IO.Path.Combine(Folder, "writing.pdf")))
         Dim plan = PdfText(Export("Learning Plan", pdf, "plan.pdf"))
         For Each s In {"Kim's Learning Plan", "Learning Plan details", "Learn to weld", "Page 1"}
             Assert.Contains(s, plan)
@@ -97,6 +105,9 @@ Public Class ExportTests
         For Each s In {"Kim's Writing TasksCALRENO|", "Writing task 2", "Step one", "Forklift topic"}
             Assert.Contains(s, writing)
         Next
+        Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(IO.Path.Combine(Folder, "writing.docx"), False)
+            Assert.Equal(2, d.MainDocumentPart.ImageParts.Count()) ' the topic picture and the logos
+        End Using
         Dim plan = DocxText(Export("Learning Plan", docx, "plan.docx"))
         For Each s In {"Kim's Learning PlanCALRENO|", "Learning Plan details", "Learn to weld"}
             Assert.Contains(s, plan)
