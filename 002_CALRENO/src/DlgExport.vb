@@ -155,6 +155,11 @@ Public Class DlgExport
             ' Selecting the matching file type raises SelectedIndexChanged, which re-applies the
             ' same extension. An unrecognised extension leaves the dropdown unchanged.
             AlterFileExt(FileName)
+            ' Speaking has one file type, WAV, so a name typed with another extension takes .wav.
+            If CbxContent.SelectedItem = "Speaking Exercises" Then
+                CbxFileType.SelectedIndex = 0
+                CbxFileType_SelectedIndexChanged(CbxFileType, EventArgs.Empty)
+            End If
         End If
     End Sub
 

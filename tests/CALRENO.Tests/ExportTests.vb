@@ -120,6 +120,9 @@ Public Class ExportTests
         Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(wav, 0, 4))
         Assert.True(wav.Length > 44)
         Assert.Equal(Recording.StoredRecording, wav)
+        ' A Word name typed in the save dialog still saves the recording, as WAV, its one file type.
+        Export("Speaking Exercises", "Wave file (WAV)", "Kim2.docx")
+        Assert.Equal(wav, IO.File.ReadAllBytes(IO.Path.Combine(Folder, "Kim2.wav")))
     End Sub
 
     <Fact>
