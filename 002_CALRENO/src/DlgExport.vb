@@ -150,6 +150,8 @@ Public Class DlgExport
             ' "x.pdf", which rebuild to "C:\x.pdf".
             FileDir = oldDir.TrimEnd("\"c)
             FileName = DlgSave.FileName.Replace(FileDir, "").TrimStart("\"c)
+            ' The extension checks here and in ExportReport are for lower case, as the dropdown writes it.
+            FileName = FileName.Remove(FileName.Length - Path.GetExtension(FileName).Length) & Path.GetExtension(FileName).ToLower()
             BtnLoc.Text = String.Format("{0}\{1}", FileDir, FileName)
 
             ' Selecting the matching file type raises SelectedIndexChanged, which re-applies the
