@@ -130,7 +130,7 @@ Public Class ExportToDocx
                 If Settings.ChkLrgPlan.Checked Then
                     document = AddText(FrmFont.Fonts(1), FrmFont.Sizes(1), False, False, "Learning plan", document)
                     sec1Txt = $"{CandidateName}'s Learning Plan:" & vbCrLf & Report.CleanLearningPlan()
-                    If sec1Txt = "" Then
+                    If Report.CleanLearningPlan() = "" Then
                         sec1Txt = "Did not do a learning plan"
                     Else
                         sec1Txt &= $"{vbCrLf}{vbCrLf}{GuideName}'s notes:{vbCrLf}{AssessorNotes(1)}"
@@ -142,7 +142,7 @@ Public Class ExportToDocx
                 If Settings.ChkWtgTask.Checked Then
                     document = AddText(FrmFont.Fonts(1), FrmFont.Sizes(1), False, False, "Writing activities", document)
                     sec1Txt = $"{CandidateName}'s Writing activity:" & vbCrLf & Report.CleanWritingTask()
-                    If sec1Txt = "" Then
+                    If Report.CleanWritingTask() = "" Then
                         sec1Txt = "Did not do a writing task."
                     Else
                         sec1Txt &= $"{vbCrLf}{vbCrLf}{GuideName}'s notes:{vbCrLf}{AssessorNotes(2)}"

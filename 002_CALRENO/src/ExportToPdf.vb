@@ -164,7 +164,7 @@ Public Class ExportToPdf
                 'learning plan
                 doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, "Learning plan"))
                 tx = $"{CandidateName}'s Learning Plan:{vbNewLine}{Report.CleanLearningPlan}"
-                If tx = "" Then
+                If Report.CleanLearningPlan = "" Then
                     tx = "Did not do a learning plan"
                 Else
                     'append assessor notes
@@ -176,7 +176,7 @@ Public Class ExportToPdf
                 'writing activity
                 doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, "Writing activities"))
                 tx = $"{CandidateName}'s Writing activity:{vbNewLine}{Report.CleanWritingTask}"
-                If tx = "" Then
+                If Report.CleanWritingTask = "" Then
                     tx = "Did not do a writing task."
                 Else
                     'append assessor notes
@@ -294,7 +294,7 @@ Public Class ExportToPdf
 
         'learning plan
         Dim LearningPlanContent As String = $"{CandidateName}'s Learning Plan:{vbNewLine}{Report.CleanLearningPlan}"
-        If LearningPlanContent = "" Then LearningPlanContent = "Did not do a learning plan"
+        If Report.CleanLearningPlan = "" Then LearningPlanContent = "Did not do a learning plan"
         doc.Add(MakeBoxParagraph("Learning Plan details", LearningPlanContent))
 
         prg.Value += 1
