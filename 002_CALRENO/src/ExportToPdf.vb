@@ -26,243 +26,246 @@ Public Class ExportToPdf
         Dim Wt As New PdfWriter(FilePath)
         Dim Pd As New PdfDocument(Wt)
         Dim doc As New Document(Pd)
-        ' Register the handler before any content is added so the first page gets its header and
-        ' footer too. END_PAGE also fires for the last page when doc.Close runs.
-        Pd.AddEventHandler(PdfDocumentEvent.END_PAGE, PageEnded)
+        Try
+            ' Register the handler before any content is added so the first page gets its header and
+            ' footer too. END_PAGE also fires for the last page when doc.Close runs.
+            Pd.AddEventHandler(PdfDocumentEvent.END_PAGE, PageEnded)
 
-        Dim margin As Single = 70
-        doc.SetLeftMargin(margin)
-        doc.SetRightMargin(margin)
+            Dim margin As Single = 70
+            doc.SetLeftMargin(margin)
+            doc.SetRightMargin(margin)
 
-        'page dimensions
-        Dim PageSize As PageSize = Pd.GetDefaultPageSize
-        Dim PageWidth As Single = PageSize.GetWidth
-        Dim PageHeight As Single = PageSize.GetHeight
+            'page dimensions
+            Dim PageSize As PageSize = Pd.GetDefaultPageSize
+            Dim PageWidth As Single = PageSize.GetWidth
+            Dim PageHeight As Single = PageSize.GetHeight
 
-        'Title
-        doc.Add(WriteParagraph(0, 24, True, True, "Skills Assessment"))
+            'Title
+            doc.Add(WriteParagraph(0, 24, True, True, "Skills Assessment"))
 
-        Dim tx As String
+            Dim tx As String
 
-        'spiky profiles & candidate table
-        If My.Forms.Settings.ChkRepSpike1.Checked And My.Forms.Settings.ChkRepCand.Checked Then
-            'spiky & candidate table
-            Dim Img As Image = ConvertImage(Artist.DrawSpikyProfile(PageWidth * 0.6, 200))
-            ' The chart is drawn at 0.6 of the page width but shown at 0.5, so it is scaled down.
-            ' On A4 it is drawn 357 wide and shown 297.5 wide.
-            Img.SetWidth(PageWidth * 0.5)
-            Img.SetHeight(PageHeight * 0.2)
-            Img.SetHorizontalAlignment(HorizontalAlignment.RIGHT)
+            'spiky profiles & candidate table
+            If My.Forms.Settings.ChkRepSpike1.Checked And My.Forms.Settings.ChkRepCand.Checked Then
+                'spiky & candidate table
+                Dim Img As Image = ConvertImage(Artist.DrawSpikyProfile(PageWidth * 0.6, 200))
+                ' The chart is drawn at 0.6 of the page width but shown at 0.5, so it is scaled down.
+                ' On A4 it is drawn 357 wide and shown 297.5 wide.
+                Img.SetWidth(PageWidth * 0.5)
+                Img.SetHeight(PageHeight * 0.2)
+                Img.SetHorizontalAlignment(HorizontalAlignment.RIGHT)
 
-            ' A y above zero pins the table at a fixed position outside the flow, so the
-            ' right-aligned chart added next can sit beside it. On the default A4 page (595 x 842)
-            ' the table is about 198 wide and its bottom edge sits at about 602.
-            Dim objtable As Table = MakeTable(PageWidth / 3, margin + 10, PageHeight * 0.2, PageHeight * 0.715, 1)
-            doc.Add(objtable)
-            doc.Add(Img)
-            prg.Value += 1
+                ' A y above zero pins the table at a fixed position outside the flow, so the
+                ' right-aligned chart added next can sit beside it. On the default A4 page (595 x 842)
+                ' the table is about 198 wide and its bottom edge sits at about 602.
+                Dim objtable As Table = MakeTable(PageWidth / 3, margin + 10, PageHeight * 0.2, PageHeight * 0.715, 1)
+                doc.Add(objtable)
+                doc.Add(Img)
+                prg.Value += 1
 
-        ElseIf My.Forms.Settings.ChkRepSpike1.Checked Then
-            Dim Img As Image = ConvertImage(Artist.DrawSpikyProfile(PageWidth * 0.8, 200)) 'only spiky
-            Img.SetWidth(PageWidth)
-            Img.SetHeight(PageHeight * 0.2)
-            Img.SetHorizontalAlignment(HorizontalAlignment.CENTER)
-            doc.Add(Img)
-            prg.Value += 1
+            ElseIf My.Forms.Settings.ChkRepSpike1.Checked Then
+                Dim Img As Image = ConvertImage(Artist.DrawSpikyProfile(PageWidth * 0.8, 200)) 'only spiky
+                Img.SetWidth(PageWidth)
+                Img.SetHeight(PageHeight * 0.2)
+                Img.SetHorizontalAlignment(HorizontalAlignment.CENTER)
+                doc.Add(Img)
+                prg.Value += 1
 
-        ElseIf My.Forms.Settings.ChkRepCand.Checked Then
-            ' A y of 0 leaves the table in normal flow; MakeTable only fixes the position when y
-            ' is above 0.
-            Dim objtable As Table = MakeTable(PageWidth, margin, PageHeight * 0.1, 0, 2) 'only candidate 2 columns
-            objtable.SetHorizontalAlignment(HorizontalAlignment.CENTER)
-            doc.Add(objtable)
-            prg.Value += 1
-        End If
+            ElseIf My.Forms.Settings.ChkRepCand.Checked Then
+                ' A y of 0 leaves the table in normal flow; MakeTable only fixes the position when y
+                ' is above 0.
+                Dim objtable As Table = MakeTable(PageWidth, margin, PageHeight * 0.1, 0, 2) 'only candidate 2 columns
+                objtable.SetHorizontalAlignment(HorizontalAlignment.CENTER)
+                doc.Add(objtable)
+                prg.Value += 1
+            End If
 
-        'benchmark key
-        If My.Forms.Settings.ChkRepBench.Checked And FrmBenchmarks.CourseName <> "" And My.Forms.Settings.ChkRepSpike1.Checked Then
-            Dim BenchImg As Image = ConvertImage(Artist.DrawBenchmarkKey(PageWidth * 0.6, PageHeight * 0.1))
-            doc.Add(New Paragraph)
-            With BenchImg
-                .SetHorizontalAlignment(HorizontalAlignment.CENTER)
-                .SetWidth(PageWidth * 0.4)
-                .SetHeight(PageHeight * 0.066)
-            End With
-            doc.Add(BenchImg)
-            prg.Value += 1
-        End If
+            'benchmark key
+            If My.Forms.Settings.ChkRepBench.Checked And FrmBenchmarks.CourseName <> "" And My.Forms.Settings.ChkRepSpike1.Checked Then
+                Dim BenchImg As Image = ConvertImage(Artist.DrawBenchmarkKey(PageWidth * 0.6, PageHeight * 0.1))
+                doc.Add(New Paragraph)
+                With BenchImg
+                    .SetHorizontalAlignment(HorizontalAlignment.CENTER)
+                    .SetWidth(PageWidth * 0.4)
+                    .SetHeight(PageHeight * 0.066)
+                End With
+                doc.Add(BenchImg)
+                prg.Value += 1
+            End If
 
-        'Overview
-        If My.Forms.Settings.ChkRepOverview.Checked Then
-            doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, "Overview"))
-            doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, Report.WriteOverview))
-            prg.Value += 1
-        End If
+            'Overview
+            If My.Forms.Settings.ChkRepOverview.Checked Then
+                doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, "Overview"))
+                doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, Report.WriteOverview))
+                prg.Value += 1
+            End If
 
-        'break down by skill and indicator
-        If My.Forms.Settings.ChkBrkSkill.Checked Then
-            Dim IndByInd As String() = Report.MakeIndicatorHeadings
-            Dim IndByskill As String() = MakeSkillList()
-            For Each skill In IndByskill
-                doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, skill))
-                'overview
-                If My.Forms.Settings.ChkBrkSkillOverview.Checked Then doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, Report.DescribeSkill(skill)))
-                'spiky
-                If My.Forms.Settings.ChkBrkSkillSpiky.Checked Then
-                    Dim Img As Image = ConvertImage(Artist.DrawSubSpiky(skill, PageWidth * 0.4, PageHeight * 0.15))
-                    Img.SetHorizontalAlignment(HorizontalAlignment.CENTER)
-                    doc.Add(Img)
-                    doc.Add(New Paragraph)
+            'break down by skill and indicator
+            If My.Forms.Settings.ChkBrkSkill.Checked Then
+                Dim IndByInd As String() = Report.MakeIndicatorHeadings
+                Dim IndByskill As String() = MakeSkillList()
+                For Each skill In IndByskill
+                    doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, skill))
+                    'overview
+                    If My.Forms.Settings.ChkBrkSkillOverview.Checked Then doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, Report.DescribeSkill(skill)))
+                    'spiky
+                    If My.Forms.Settings.ChkBrkSkillSpiky.Checked Then
+                        Dim Img As Image = ConvertImage(Artist.DrawSubSpiky(skill, PageWidth * 0.4, PageHeight * 0.15))
+                        Img.SetHorizontalAlignment(HorizontalAlignment.CENTER)
+                        doc.Add(Img)
+                        doc.Add(New Paragraph)
+                    End If
+                    'individual indicators
+                    If My.Forms.Settings.ChkBrkInd.Checked Then
+                        Dim IndicatorList As Short() = Report.FindIndicators(skill)
+                        For Each ind In IndicatorList
+                            ' Indicator numbers index IndByInd directly, so each one must be a valid
+                            ' index into the heading array and must fit in a Byte.
+                            Dim ThisInd As Byte = ind
+                            Dim IndText As String = IndByInd(ThisInd)
+                            doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, IndText))
+                            If My.Forms.Settings.ChkBrkIndOverview.Checked = True Then
+                                Dim Indoverview As String = Report.GetIndicatorSubheading(ThisInd)
+                                doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, Indoverview))
+                            End If
+                        Next
+                    End If
+                Next
+                prg.Value += 1
+            End If
+
+            If HasSection1() Then
+                doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, "Section 1"))
+                tx = $"In Section 1, {CandidateName} was presented with three tasks. The initial task required the {CandidateName} to engage in a conversation with the guide, while the second task involved creating a learning plan. The third task involved a series of two writing exercises.{vbNewLine}{vbNewLine}In Section 3, the assessor evaluated all three activities."
+                If My.Forms.Settings.ChkMap.Checked Then tx &= " The results of this evaluation are shown in the following chart."
+                doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
+                'add map section1
+                If My.Forms.Settings.ChkMap.Checked Then
+                    Dim MapImg As Image = ConvertImage(Artist.DrawSection1Map(800, 600))
+                    With MapImg
+                        .SetHorizontalAlignment(HorizontalAlignment.CENTER)
+                        .SetWidth(PageWidth * 0.8)
+                        .SetHeight(PageHeight * 0.4)
+                    End With
+                    doc.Add(MapImg)
                 End If
-                'individual indicators
-                If My.Forms.Settings.ChkBrkInd.Checked Then
-                    Dim IndicatorList As Short() = Report.FindIndicators(skill)
-                    For Each ind In IndicatorList
-                        ' Indicator numbers index IndByInd directly, so each one must be a valid
-                        ' index into the heading array and must fit in a Byte.
-                        Dim ThisInd As Byte = ind
-                        Dim IndText As String = IndByInd(ThisInd)
-                        doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, IndText))
-                        If My.Forms.Settings.ChkBrkIndOverview.Checked = True Then
-                            Dim Indoverview As String = Report.GetIndicatorSubheading(ThisInd)
-                            doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, Indoverview))
-                        End If
+                If My.Forms.Settings.CheckSpkAct.Checked Then
+                    'speaking activity
+                    doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, "Speaking with the guide"))
+                    tx = Report.DescribeSpeaking
+                    If tx = "" Then
+                        tx = "Did not do a speaking task."
+                    Else
+                        'append assessor notes
+                        tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes(3)}"
+                    End If
+                    doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
+                End If
+                If My.Forms.Settings.ChkLrgPlan.Checked Then
+                    'learning plan
+                    doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, "Learning plan"))
+                    tx = $"{CandidateName}'s Learning Plan:{vbNewLine}{Report.CleanLearningPlan}"
+                    If Report.CleanLearningPlan = "" Then
+                        tx = "Did not do a learning plan"
+                    Else
+                        'append assessor notes
+                        tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes(1)}"
+                    End If
+                    doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
+                End If
+                If My.Forms.Settings.ChkWtgTask.Checked Then
+                    'writing activity
+                    doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, "Writing activities"))
+                    tx = $"{CandidateName}'s Writing activity:{vbNewLine}{Report.CleanWritingTask}"
+                    If Report.CleanWritingTask = "" Then
+                        tx = "Did not do a writing task."
+                    Else
+                        'append assessor notes
+                        tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes(2)}"
+                    End If
+                    doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
+                End If
+                prg.Value += 1
+            End If
+
+            If My.Forms.Settings.ChkS2.Checked And FinishedSection2 Then
+                doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, "Section 2"))
+                If My.Forms.Settings.ChkMap.Checked Then
+                    'section2 story
+                    tx = $"{CandidateName} carried out a sequence of tasks in section 2, and the subsequent map illustrates {CandidateName}'s overall advancement."
+                    If My.Forms.Settings.ChkRepAssCand.Checked Then
+                        tx &= " Below the map, there are particulars about each specific activity."
+                    End If
+                    doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
+                    'add the map
+                    Dim ActivityMapImg As Image = MakeImageBorder(ConvertImage(Artist.DrawActivityMap(PageWidth * 0.8, PageHeight * 0.3)))
+                    doc.Add(ActivityMapImg)
+                    'add Activity key
+                    Dim ImgKey As Image = ConvertImage(Artist.DrawActivityKey(PageWidth * 0.8, PageHeight * 0.05))
+                    With ImgKey
+                        .SetHorizontalAlignment(HorizontalAlignment.CENTER)
+                        .SetWidth(PageWidth * 0.6)
+                        .SetHeight(PageHeight * 0.0375)
+                    End With
+                    doc.Add(ImgKey)
+                End If
+                If My.Forms.Settings.ChkRepAssCand.Checked Then
+                    'the activities
+                    Report.MakeUniqueActivities(2)
+                    For x = 0 To Report.UniqueActivitiesImg.Count - 1
+                        doc.Add(MakeActivityTable(x, PageWidth, 0.6, "Activity"))
+                        doc.Add(New Paragraph)
+                        doc.Add(New Paragraph)
+                        prg.Value += 1
                     Next
                 End If
-            Next
-            prg.Value += 1
-        End If
+            End If
 
-        If HasSection1() Then
-            doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, "Section 1"))
-            tx = $"In Section 1, {CandidateName} was presented with three tasks. The initial task required the {CandidateName} to engage in a conversation with the guide, while the second task involved creating a learning plan. The third task involved a series of two writing exercises.{vbNewLine}{vbNewLine}In Section 3, the assessor evaluated all three activities."
-            If My.Forms.Settings.ChkMap.Checked Then tx &= " The results of this evaluation are shown in the following chart."
-            doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
-            'add map section1
-            If My.Forms.Settings.ChkMap.Checked Then
-                Dim MapImg As Image = ConvertImage(Artist.DrawSection1Map(800, 600))
-                With MapImg
-                    .SetHorizontalAlignment(HorizontalAlignment.CENTER)
-                    .SetWidth(PageWidth * 0.8)
-                    .SetHeight(PageHeight * 0.4)
-                End With
-                doc.Add(MapImg)
-            End If
-            If My.Forms.Settings.CheckSpkAct.Checked Then
-                'speaking activity
-                doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, "Speaking with the guide"))
-                tx = Report.DescribeSpeaking
-                If tx = "" Then
-                    tx = "Did not do a speaking task."
-                Else
-                    'append assessor notes
-                    tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes(3)}"
-                End If
-                doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
-            End If
-            If My.Forms.Settings.ChkLrgPlan.Checked Then
-                'learning plan
-                doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, "Learning plan"))
-                tx = $"{CandidateName}'s Learning Plan:{vbNewLine}{Report.CleanLearningPlan}"
-                If Report.CleanLearningPlan = "" Then
-                    tx = "Did not do a learning plan"
-                Else
-                    'append assessor notes
-                    tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes(1)}"
-                End If
-                doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
-            End If
-            If My.Forms.Settings.ChkWtgTask.Checked Then
-                'writing activity
-                doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, "Writing activities"))
-                tx = $"{CandidateName}'s Writing activity:{vbNewLine}{Report.CleanWritingTask}"
-                If Report.CleanWritingTask = "" Then
-                    tx = "Did not do a writing task."
-                Else
-                    'append assessor notes
-                    tx &= $"{vbNewLine}{vbNewLine}{Guidename}'s notes:{vbNewLine}{AssessorNotes(2)}"
-                End If
-                doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
-            End If
-            prg.Value += 1
-        End If
+            If My.Forms.Settings.ChkRepAssAss.Checked And My.Forms.Settings.ChkS3.Checked And FinishedSection3() Then
+                'Section 3
+                'spaces
+                doc.Add(New Paragraph)
+                doc.Add(New Paragraph)
 
-        If My.Forms.Settings.ChkS2.Checked And FinishedSection2 Then
-            doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, "Section 2"))
-            If My.Forms.Settings.ChkMap.Checked Then
-                'section2 story
-                tx = $"{CandidateName} carried out a sequence of tasks in section 2, and the subsequent map illustrates {CandidateName}'s overall advancement."
-                If My.Forms.Settings.ChkRepAssCand.Checked Then
-                    tx &= " Below the map, there are particulars about each specific activity."
-                End If
+                doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, "Section 3"))
+                'story
+                tx = $"In Section 3, {GuideName} completed the following activities to assess {CandidateName}'s learning plans, writing tasks and speaking skills."
                 doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
-                'add the map
-                Dim ActivityMapImg As Image = MakeImageBorder(ConvertImage(Artist.DrawActivityMap(PageWidth * 0.8, PageHeight * 0.3)))
-                doc.Add(ActivityMapImg)
-                'add Activity key
-                Dim ImgKey As Image = ConvertImage(Artist.DrawActivityKey(PageWidth * 0.8, PageHeight * 0.05))
-                With ImgKey
-                    .SetHorizontalAlignment(HorizontalAlignment.CENTER)
-                    .SetWidth(PageWidth * 0.6)
-                    .SetHeight(PageHeight * 0.0375)
-                End With
-                doc.Add(ImgKey)
-            End If
-            If My.Forms.Settings.ChkRepAssCand.Checked Then
-                'the activities
-                Report.MakeUniqueActivities(2)
+                ' The same lists are refilled for section 3, which replaces the section 2 contents.
+                Report.MakeUniqueActivities(3)
                 For x = 0 To Report.UniqueActivitiesImg.Count - 1
-                    doc.Add(MakeActivityTable(x, PageWidth, 0.6, "Activity"))
+                    ' The "Response" type gives the plain activity image. Only "Activity" gets the
+                    ' overlay.
+                    doc.Add(MakeActivityTable(x, PageWidth, 0.75, "Response"))
                     doc.Add(New Paragraph)
                     doc.Add(New Paragraph)
                     prg.Value += 1
                 Next
+
             End If
-        End If
 
-        If My.Forms.Settings.ChkRepAssAss.Checked And My.Forms.Settings.ChkS3.Checked And FinishedSection3() Then
-            'Section 3
-            'spaces
-            doc.Add(New Paragraph)
-            doc.Add(New Paragraph)
-
-            doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, "Section 3"))
-            'story
-            tx = $"In Section 3, {GuideName} completed the following activities to assess {CandidateName}'s learning plans, writing tasks and speaking skills."
-            doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, tx))
-            ' The same lists are refilled for section 3, which replaces the section 2 contents.
-            Report.MakeUniqueActivities(3)
-            For x = 0 To Report.UniqueActivitiesImg.Count - 1
-                ' The "Response" type gives the plain activity image. Only "Activity" gets the
-                ' overlay.
-                doc.Add(MakeActivityTable(x, PageWidth, 0.75, "Response"))
-                doc.Add(New Paragraph)
-                doc.Add(New Paragraph)
+            If My.Forms.Settings.ChkBrkSkillRec.Checked Then
+                doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, "Recommended activities"))
+                Dim Recommends As String() = CompileRecommendations()
+                For x = 0 To Recommends.Length - 1
+                    ' Empty recommendation strings are skipped, so gaps in the array leave no blank
+                    ' paragraphs.
+                    If Recommends(x) <> "" Then doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, Recommends(x)))
+                Next
                 prg.Value += 1
-            Next
+            End If
 
-        End If
+            'body
+            tx = "Compiled using" & vbNewLine & "CALRENO Literacy and Numeracy Assessment Software" & vbNewLine & "© 2022 Nortetra Training Ltd" & vbNewLine & "Developed by Sample Software Studio"
+            doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, True, tx))
 
-        If My.Forms.Settings.ChkBrkSkillRec.Checked Then
-            doc.Add(WriteParagraph(0, FrmFont.Sizes(0), True, False, "Recommended activities"))
-            Dim Recommends As String() = CompileRecommendations()
-            For x = 0 To Recommends.Length - 1
-                ' Empty recommendation strings are skipped, so gaps in the array leave no blank
-                ' paragraphs.
-                If Recommends(x) <> "" Then doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, Recommends(x)))
-            Next
-            prg.Value += 1
-        End If
+            Dim Img2 As Image = ConvertImage(Artist.DrawLogos(PageWidth * 0.6, PageHeight * 0.12))
+            Img2.SetHorizontalAlignment(HorizontalAlignment.CENTER)
+            doc.Add(Img2)
 
-        'body
-        tx = "Compiled using" & vbNewLine & "CALRENO Literacy and Numeracy Assessment Software" & vbNewLine & "© 2022 Nortetra Training Ltd" & vbNewLine & "Developed by Sample Software Studio"
-        doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, True, tx))
-
-        Dim Img2 As Image = ConvertImage(Artist.DrawLogos(PageWidth * 0.6, PageHeight * 0.12))
-        Img2.SetHorizontalAlignment(HorizontalAlignment.CENTER)
-        doc.Add(Img2)
-
-        doc.Close()
+        Finally
+            doc.Close()
+        End Try
     End Sub
     Public Shared Sub WriteLearningPlan(FilePath As String, prg As ProgressBar)
         'initialise progress bar
@@ -273,125 +276,131 @@ Public Class ExportToPdf
         Dim Wt As New PdfWriter(FilePath)
         Dim Pd As New PdfDocument(Wt)
         Dim doc As New Document(Pd)
-        Pd.AddEventHandler(PdfDocumentEvent.END_PAGE, PageEnded)
+        Try
+            Pd.AddEventHandler(PdfDocumentEvent.END_PAGE, PageEnded)
 
-        Dim margin As Single = 70
-        doc.SetLeftMargin(margin)
-        doc.SetRightMargin(margin)
+            Dim margin As Single = 70
+            doc.SetLeftMargin(margin)
+            doc.SetRightMargin(margin)
 
-        'page dimensions
-        Dim PageSize As PageSize = Pd.GetDefaultPageSize
-        Dim PageWidth As Single = PageSize.GetWidth
-        Dim PageHeight As Single = PageSize.GetHeight
+            'page dimensions
+            Dim PageSize As PageSize = Pd.GetDefaultPageSize
+            Dim PageWidth As Single = PageSize.GetWidth
+            Dim PageHeight As Single = PageSize.GetHeight
 
-        'Title
-        doc.Add(WriteParagraph(0, 24, True, True, Doctype))
+            'Title
+            doc.Add(WriteParagraph(0, 24, True, True, Doctype))
 
-        'candidate table
-        Dim objtable As Table = MakeTable(PageWidth, margin, PageHeight * 0.1, 0, 2) 'only candidate 2 columns
-        objtable.SetHorizontalAlignment(HorizontalAlignment.CENTER)
-        doc.Add(objtable)
+            'candidate table
+            Dim objtable As Table = MakeTable(PageWidth, margin, PageHeight * 0.1, 0, 2) 'only candidate 2 columns
+            objtable.SetHorizontalAlignment(HorizontalAlignment.CENTER)
+            doc.Add(objtable)
 
-        'learning plan
-        Dim LearningPlanContent As String = $"{CandidateName}'s Learning Plan:{vbNewLine}{Report.CleanLearningPlan}"
-        If Report.CleanLearningPlan = "" Then LearningPlanContent = "Did not do a learning plan"
-        doc.Add(MakeBoxParagraph("Learning Plan details", LearningPlanContent))
+            'learning plan
+            Dim LearningPlanContent As String = $"{CandidateName}'s Learning Plan:{vbNewLine}{Report.CleanLearningPlan}"
+            If Report.CleanLearningPlan = "" Then LearningPlanContent = "Did not do a learning plan"
+            doc.Add(MakeBoxParagraph("Learning Plan details", LearningPlanContent))
 
-        prg.Value += 1
+            prg.Value += 1
 
-        'notes
-        Dim txt As String = "Compiled using" & vbNewLine & "CALRENO Literacy and Numeracy Assessment Software" & vbNewLine & "© 2022 Nortetra Training Ltd" & vbNewLine & "Developed by Sample Software Studio"
-        doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, True, txt))
-        Dim Img As Image = ConvertImage(Artist.DrawLogos(PageWidth * 0.6, PageHeight * 0.12))
-        Img.SetHorizontalAlignment(HorizontalAlignment.CENTER)
-        doc.Add(Img)
-        doc.Close()
+            'notes
+            Dim txt As String = "Compiled using" & vbNewLine & "CALRENO Literacy and Numeracy Assessment Software" & vbNewLine & "© 2022 Nortetra Training Ltd" & vbNewLine & "Developed by Sample Software Studio"
+            doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, True, txt))
+            Dim Img As Image = ConvertImage(Artist.DrawLogos(PageWidth * 0.6, PageHeight * 0.12))
+            Img.SetHorizontalAlignment(HorizontalAlignment.CENTER)
+            doc.Add(Img)
+        Finally
+            doc.Close()
+        End Try
     End Sub
     Public Shared Sub WriteWritingTask(FilePath As String, prg As ProgressBar)
         Doctype = "Writing Tasks"
         Dim Wt As New PdfWriter(FilePath)
         Dim Pd As New PdfDocument(Wt)
         Dim doc As New Document(Pd)
-        Pd.AddEventHandler(PdfDocumentEvent.END_PAGE, PageEnded)
+        Try
+            Pd.AddEventHandler(PdfDocumentEvent.END_PAGE, PageEnded)
 
-        Dim margin As Single = 70
-        doc.SetLeftMargin(margin)
-        doc.SetRightMargin(margin)
+            Dim margin As Single = 70
+            doc.SetLeftMargin(margin)
+            doc.SetRightMargin(margin)
 
-        'page dimensions
-        Dim PageSize As PageSize = Pd.GetDefaultPageSize
-        Dim PageWidth As Single = PageSize.GetWidth
-        Dim PageHeight As Single = PageSize.GetHeight
+            'page dimensions
+            Dim PageSize As PageSize = Pd.GetDefaultPageSize
+            Dim PageWidth As Single = PageSize.GetWidth
+            Dim PageHeight As Single = PageSize.GetHeight
 
-        'Title
-        doc.Add(WriteParagraph(0, 24, True, True, Doctype))
+            'Title
+            doc.Add(WriteParagraph(0, 24, True, True, Doctype))
 
-        'candidate table
-        Dim objtable As Table = MakeTable(PageWidth, margin, PageHeight * 0.1, 0, 2) 'only candidate 2 columns
-        objtable.SetHorizontalAlignment(HorizontalAlignment.CENTER)
-        doc.Add(objtable)
+            'candidate table
+            Dim objtable As Table = MakeTable(PageWidth, margin, PageHeight * 0.1, 0, 2) 'only candidate 2 columns
+            objtable.SetHorizontalAlignment(HorizontalAlignment.CENTER)
+            doc.Add(objtable)
 
-        'process writing task html
-        Dim text As String = WritingTask
-        ' VB has no escape sequences, so "\n" here is a literal backslash followed by n. The first
-        ' Replace trims the spaces around each marker, and the second turns the marker into a real
-        ' line break.
-        text = text.Replace(" \n ", "\n").Replace("\n", vbNewLine)
-        ' Each piece is expected to start with a tag: "b]" for bold body, "h]" for a sub-heading,
-        ' "m]" for a comment, "r]" for a response, or "img:name]". Text before the first "[" and
-        ' pieces with other tags are dropped.
-        Dim items As String() = text.Split("[")
-        prg.Maximum = items.Length + 1
-        Dim picls As New List(Of String) From {
-            $"{Root}\content\section2\images\topics\",
-            $"{Root}\content\section2\storyboards\incidents\"
-        }
-        For Each bit In items
-            If bit.StartsWith("b]") Then
-                'body
-                doc.Add(WriteParagraph(2, FrmFont.Sizes(2), True, False, bit.Replace("b]", "")))
-            ElseIf bit.StartsWith("h]") Then
-                'sub-heading
-                doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, bit.Replace("h]", "")))
-            ElseIf bit.StartsWith("m]") OrElse bit.StartsWith("r]") Then
-                'comment, or the candidate's response
-                doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, bit.Substring(2)))
-            ElseIf bit.StartsWith("img:") Then
-                'image
-                Dim PicName As String = bit.Replace("img:", "").Replace("]", "")
-                ' Only line breaks and spaces are removed, so the rest of the name must match the
-                ' file name exactly.
-                PicName = RemoveBadAsciiCharacters(PicName)
-                ' Topic images are searched before storyboard images, and the first match wins.
-                ' When no file matches, nothing is added for that piece.
-                For Each loc As String In picls
-                    Dim fullpath As String = $"{loc}{PicName}.png"
-                    If IO.File.Exists(fullpath) Then
-                        Dim PicBitMap As Bitmap = Bitmap.FromStream(IO.File.OpenRead(fullpath))
-                        Dim TopicImage As Image = ConvertImage(PicBitMap)
-                        ' "/" is floating-point division, so the aspect ratio is kept. For an 800
-                        ' x 600 picture the ratio is 0.75, so on A4 it is shown 357 wide and about
-                        ' 268 high.
-                        Dim ratio As Double = PicBitMap.Height / PicBitMap.Width
-                        Dim w As Double = PageWidth * 0.6
-                        Dim h As Double = w * ratio
-                        TopicImage.SetWidth(w)
-                        TopicImage.SetHeight(h)
-                        doc.Add(TopicImage)
-                        Exit For
-                    End If
-                Next
-            End If
-        Next
+            'process writing task html
+            Dim text As String = WritingTask
+            ' VB has no escape sequences, so "\n" here is a literal backslash followed by n. The first
+            ' Replace trims the spaces around each marker, and the second turns the marker into a real
+            ' line break.
+            text = text.Replace(" \n ", "\n").Replace("\n", vbNewLine)
+            ' Each piece is expected to start with a tag: "b]" for bold body, "h]" for a sub-heading,
+            ' "m]" for a comment, "r]" for a response, or "img:name]". Text before the first "[" and
+            ' pieces with other tags are dropped.
+            Dim items As String() = text.Split("[")
+            prg.Maximum = items.Length + 1
+            Dim picls As New List(Of String) From {
+                $"{Root}\content\section2\images\topics\",
+                $"{Root}\content\section2\storyboards\incidents\"
+            }
+            For Each bit In items
+                If bit.StartsWith("b]") Then
+                    'body
+                    doc.Add(WriteParagraph(2, FrmFont.Sizes(2), True, False, bit.Replace("b]", "")))
+                ElseIf bit.StartsWith("h]") Then
+                    'sub-heading
+                    doc.Add(WriteParagraph(1, FrmFont.Sizes(1), False, False, bit.Replace("h]", "")))
+                ElseIf bit.StartsWith("m]") OrElse bit.StartsWith("r]") Then
+                    'comment, or the candidate's response
+                    doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, False, bit.Substring(2)))
+                ElseIf bit.StartsWith("img:") Then
+                    'image
+                    Dim PicName As String = bit.Replace("img:", "").Replace("]", "")
+                    ' Only line breaks and spaces are removed, so the rest of the name must match
+                    ' the file name exactly.
+                    PicName = RemoveBadAsciiCharacters(PicName)
+                    ' Topic images are searched before storyboard images, and the first match wins.
+                    ' When no file matches, nothing is added for that piece.
+                    For Each loc As String In picls
+                        Dim fullpath As String = $"{loc}{PicName}.png"
+                        If IO.File.Exists(fullpath) Then
+                            Dim PicBitMap As Bitmap = Bitmap.FromStream(IO.File.OpenRead(fullpath))
+                            Dim TopicImage As Image = ConvertImage(PicBitMap)
+                            ' "/" is floating-point division, so the aspect ratio is kept. For an 800
+                            ' x 600 picture the ratio is 0.75, so on A4 it is shown 357 wide and about
+                            ' 268 high.
+                            Dim ratio As Double = PicBitMap.Height / PicBitMap.Width
+                            Dim w As Double = PageWidth * 0.6
+                            Dim h As Double = w * ratio
+                            TopicImage.SetWidth(w)
+                            TopicImage.SetHeight(h)
+                            doc.Add(TopicImage)
+                            Exit For
+                        End If
+                    Next
+                End If
+            Next
 
-        'notes
-        Dim tx As String = "Compiled using" & vbNewLine & "CALRENO Literacy and Numeracy Assessment Software" & vbNewLine & "© 2022 Nortetra Training Ltd" & vbNewLine & "Developed by Sample Software Studio"
-        doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, True, tx))
-        Dim Img As Image = ConvertImage(Artist.DrawLogos(PageWidth * 0.6, PageHeight * 0.12))
-        Img.SetHorizontalAlignment(HorizontalAlignment.CENTER)
-        doc.Add(Img)
+            'notes
+            Dim tx As String = "Compiled using" & vbNewLine & "CALRENO Literacy and Numeracy Assessment Software" & vbNewLine & "© 2022 Nortetra Training Ltd" & vbNewLine & "Developed by Sample Software Studio"
+            doc.Add(WriteParagraph(2, FrmFont.Sizes(2), False, True, tx))
+            Dim Img As Image = ConvertImage(Artist.DrawLogos(PageWidth * 0.6, PageHeight * 0.12))
+            Img.SetHorizontalAlignment(HorizontalAlignment.CENTER)
+            doc.Add(Img)
 
-        doc.Close()
+        Finally
+            doc.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Drops character codes 10, 13 and 32 and keeps everything else unchanged. An empty input
@@ -579,6 +588,7 @@ Public Class ExportToPdf
             Dim Img As ImageData = ImageDataFactory.Create(ImageStream.ToArray)
             Output = New Image(Img)
         End Using
+        NewBitMap.Dispose()
         Return Output
     End Function
     Public Shared Function ConvertImageToByteArray(input As Bitmap) As Byte()
