@@ -515,9 +515,8 @@ Section1Lines:
                 ' the headers drawn below.
                 Dim x1 As Single = (XPos(n) * Unit) + (Unit + x)
                 Dim y1 As Single = y + MainH - (Score * UnitH)
-                ' The benchmark value is used as a row count directly, without the +2 or +3 shift
-                ' applied to Score.
-                Dim y11 As Single = y + MainH - (BSS * UnitH)
+                ' LevelToY gives the benchmark the same +2 or +3 shift applied to Score.
+                Dim y11 As Single = y + MainH - (Report.LevelToY(BSS) * UnitH)
                 Dim w2 As Single = Wid(n) * Unit
                 g.DrawLine(FramePen, x1, y1, w2 + x1, y1)
                 g.DrawLine(HeaderPen, x1, y11, w2 + x1, y11)

@@ -1030,7 +1030,7 @@ Public Class Report
                             YPos = YPosh
                             ActivityNo = 18
                         Else
-                            ActivityNo = 21
+                            ActivityNo = 31
                         End If
                     Case 18
                         ProgressData = {"WritingActivityContent"}
@@ -1049,8 +1049,9 @@ Public Class Report
                         'this results at this step are like "indicator result", but are placed here to save the previous spacing effect it had
                         If P5 > MaxPageYPos Then
                             ' The text is split on line breaks and only whole lines are placed, so
-                            ' a single line is never split here. Lines that do not fit go to
-                            ' Overflow, which prints at the top of the next page.
+                            ' a single line is never split here. The first line that does not fit
+                            ' and all after it go to Overflow, which prints at the top of the next
+                            ' page.
                             Dim AvailableHeightP5 As Single = MaxPageYPos - YPos - 20
 
                             Dim PartWhichFitsP5 As New StringBuilder()
@@ -1061,7 +1062,7 @@ Public Class Report
 
                             For Each LineP5 In LinesP5
                                 Dim LineSize As SizeF = e.Graphics.MeasureString(LineP5, QFont, CInt(PrintContentWidth))
-                                If OH.Height + LineSize.Height <= AvailableHeightP5 Then
+                                If PartWhichOverflowsP5.Length = 0 AndAlso OH.Height + LineSize.Height <= AvailableHeightP5 Then
                                     PartWhichFitsP5.AppendLine(LineP5)
                                     OH.Height += LineSize.Height
                                 Else
@@ -1141,7 +1142,7 @@ Public Class Report
 
                             For Each LineP5 In LinesP5
                                 Dim LineSize As SizeF = e.Graphics.MeasureString(LineP5, QFont, CInt(PrintContentWidth))
-                                If OH.Height + LineSize.Height <= AvailableHeightP5 Then
+                                If PartWhichOverflowsP5.Length = 0 AndAlso OH.Height + LineSize.Height <= AvailableHeightP5 Then
                                     PartWhichFitsP5.AppendLine(LineP5)
                                     OH.Height += LineSize.Height
                                 Else
@@ -1220,7 +1221,7 @@ Public Class Report
 
                             For Each LineP5 In LinesP5
                                 Dim LineSize As SizeF = e.Graphics.MeasureString(LineP5, QFont, CInt(PrintContentWidth))
-                                If OH.Height + LineSize.Height <= AvailableHeightP5 Then
+                                If PartWhichOverflowsP5.Length = 0 AndAlso OH.Height + LineSize.Height <= AvailableHeightP5 Then
                                     PartWhichFitsP5.AppendLine(LineP5)
                                     OH.Height += LineSize.Height
                                 Else
@@ -1781,9 +1782,10 @@ Public Class Report
 
                             Dim Up As Single = (ColsBenchmark(x) * BoxWt) + (BoxWt + PageBottom)
                             ' MapHt + YPos is the map bottom, so the dash-dot line lands level
-                            ' with the top of a bar with the same score.
+                            ' with the top of a bar with the same score. LevelToY puts the
+                            ' benchmark on the same rows.
                             Dim UpL1 As Single = MapHt + YPos - (Skill * BoxHt)
-                            Dim UpL2 As Single = MapHt + YPos - (Bench * BoxHt)
+                            Dim UpL2 As Single = MapHt + YPos - (LevelToY(Bench) * BoxHt)
                             Dim ThreeL As Single = (ColsBenchRef(x) * BoxWt)
 
                             'BENCHMARK
@@ -2879,11 +2881,11 @@ Public Class Report
     End Sub
 
     ''' <summary>
-    ''' Replaces each pixel with the mean of its red, green and blue, written back fully opaque. The
-    ''' bitmap passed in is changed in place and then returned, so a shared image stays grey
-    ''' afterwards. SetPixel throws for indexed pixel formats.
+    ''' Replaces each pixel with the mean of its red, green and blue, written back fully opaque, in
+    ''' a copy of the bitmap passed in, which is returned; a shared image keeps its colours.
     ''' </summary>
     Function BlackAndWhite(ByVal bmp As Bitmap) As Bitmap
+        bmp = New Bitmap(bmp)
         For x = 0 To bmp.Width - 1
             For y = 0 To bmp.Height - 1
                 Dim p As Color = bmp.GetPixel(x, y)
@@ -3088,6 +3090,9 @@ Public Class Report
 
     'Image overlaid on a template
     Public Shared Function OverlayImage(BottomImage As Bitmap, HistInd As Short) As Bitmap
+        ' Callers pass the place in UniqueActivitiesImg, which leaves out other sections and blank
+        ' images; the mark comes from the History row that holds this picture.
+        HistInd = History.FindIndex(Function(h) h(4) Is BottomImage)
         'GET IMAGE PATH
         Dim ResultPasser As Boolean = History(HistInd)(1)
         Dim CornerPath As Bitmap = Image.FromStream(IO.File.OpenRead($"{LLN4U.Root}\content\section3\img\{GetCorrectionMark(ResultPasser)}.png"))

@@ -4,11 +4,14 @@ Public Class ReportTests
     ReadOnly Log As TextBox = Global.CALRENO.My.MyProject.Forms.FrmConsole.TxtConsole
 
     Public Sub New()
-        ' Installed content: the tick and cross that mark activity pictures.
+        ' Installed content: the tick and cross that mark activity pictures, in colours found nowhere else.
         For Each p In {"tick", "cross"}
             Dim f = IO.Path.Combine(CStr(LLN4U.Root), "content", "section3", "img", p & ".png")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(f))
-            Using b As New Bitmap(40, 30) : b.Save(f, Imaging.ImageFormat.Png) : End Using
+            Using b As New Bitmap(40, 30), g = Graphics.FromImage(b)
+                g.Clear(If(p = "tick", Color.Lime, Color.Red))
+                b.Save(f, Imaging.ImageFormat.Png)
+            End Using
         Next
     End Sub
 
@@ -43,6 +46,80 @@ Public Class ReportTests
             r.BtnNext.PerformClick()
             If r.PrevReport.StartPage = at Then Return at + 1
         Loop
+    End Function
+
+    ''' <summary>The preview's pages as drawn (Mono's PrintPreviewControl keeps them in page_infos).</summary>
+    Private Shared Function Preview(r As Report) As Bitmap()
+        r.PrevReport.Refresh()
+        Dim pages = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(r.PrevReport)
+        Return CType(pages, Printing.PreviewPageInfo()).Select(Function(p) CType(p.Image, Bitmap)).ToArray()
+    End Function
+
+    ''' <summary>The picture's pixels, row by row, as ARGB values.</summary>
+    Private Shared Function Pixels(b As Bitmap) As Integer()
+        Dim data = b.LockBits(New Rectangle(Point.Empty, b.Size), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
+        Dim all(b.Width * b.Height - 1) As Integer
+        For y = 0 To b.Height - 1
+            Runtime.InteropServices.Marshal.Copy(data.Scan0 + y * data.Stride, all, y * b.Width, b.Width)
+        Next
+        b.UnlockBits(data)
+        Return all
+    End Function
+
+    ''' <summary>For each row of the picture, how many runs of black pixels it has of the given length:
+    ''' the map's benchmark line is dotted in runs of 3, its score line dash-dotted in runs of 15.</summary>
+    Private Shared Function Runs(b As Bitmap, length As Integer) As Integer()
+        Dim px = Pixels(b)
+        Return Enumerable.Range(0, b.Height).Select(
+            Function(y)
+                Dim count = 0, run = 0
+                For x = 0 To b.Width
+                    Dim c = If(x < b.Width, Color.FromArgb(px(y * b.Width + x)), Color.White)
+                    If c.A > 128 AndAlso CInt(c.R) + c.G + c.B < 150 Then
+                        run += 1
+                    Else
+                        If run = length Then count += 1
+                        run = 0
+                    End If
+                Next
+                Return count
+            End Function).ToArray()
+    End Function
+
+    ''' <summary>The tick (T) and cross (C) marks on the pages, in reading order.</summary>
+    Private Shared Function Marks(pages As Bitmap()) As String
+        Dim found = ""
+        For Each page In pages
+            Dim px = Pixels(page), last = ""
+            For y = 0 To page.Height - 1
+                Dim row = New ArraySegment(Of Integer)(px, y * page.Width, page.Width)
+                Dim mark = If(row.Contains(Color.Lime.ToArgb()), "T", If(row.Contains(Color.Red.ToArgb()), "C", ""))
+                If mark <> "" AndAlso mark <> last Then found &= mark
+                last = mark
+            Next
+        Next
+        Return found
+    End Function
+
+    ''' <summary>Print on the Report window (size Large) after act; the pages cups-pdf writes, as pdftotext reads them.</summary>
+    Private Function Printed(act As Action(Of Report)) As String()
+        Dim dir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim before = If(IO.Directory.Exists(dir), IO.Directory.GetFiles(dir), {})
+        Show(Function(s As RptSize) s.BtnLrg, Sub(r)
+                                       act(r)
+                                       r.BtnPrint.PerformClick()
+                                   End Sub)
+        Dim text = ""
+        For i = 1 To 60
+            Threading.Thread.Sleep(500)
+            Dim pdf = If(IO.Directory.Exists(dir), IO.Directory.GetFiles(dir, "*.pdf").Except(before).FirstOrDefault(), Nothing)
+            If pdf Is Nothing Then Continue For
+            Dim p = Process.Start(New ProcessStartInfo("pdftotext", $"""{pdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            text = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            If p.ExitCode = 0 Then Exit For
+        Next
+        Return text.TrimEnd(ChrW(12)).Split(ChrW(12))
     End Function
 
     <Fact>
@@ -89,16 +166,21 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub WithTheMapsOffSpeakingStaysAndWritingKeepsItsLineBreaks()
+    Public Sub WithTheMapsAndWritingTasksOffSpeakingAndTheLaterSectionsStayAndWritingKeepsItsLineBreaks()
         Assessment.WalkToReport()
+        ' Printed, as the preview stops at its 100-page limit in a dialog that redraws the preview.
         Show(Function(s As RptSize) s.BtnLrg, Sub(r)
                                        Global.CALRENO.My.MyProject.Forms.Settings.ChkMap.Checked = False
-                                       r.BtnContent.PerformClick()
+                                       Global.CALRENO.My.MyProject.Forms.Settings.ChkWtgTask.Checked = False
                                        Log.Clear()
-                                       r.PrevReport.Refresh()
+                                       r.BtnPrint.PerformClick()
                                    End Sub)
         Assert.Contains("MapHeadingSpk (", Log.Text)
         Assert.DoesNotContain("MapSection1 (", Log.Text)
+        Assert.DoesNotContain("WritingActivityHeading (", Log.Text)
+        For Each part In {"HeadingSection2 (", "Activity3HeadingBig (", "RecommendHeading ("}
+            Assert.Contains(part, Log.Text)
+        Next
         Dim writing = Report.CleanWritingTask()
         Assert.Contains("Step one" & vbNewLine & "Step two", writing)
         Assert.DoesNotContain("\n", writing)
@@ -109,26 +191,70 @@ Public Class ReportTests
     <Fact>
     Public Sub PrintWritesThePreviewPagesToTheCupsPdfPrinter()
         Assessment.WalkToReport()
-        Dim dir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim before = If(IO.Directory.Exists(dir), IO.Directory.GetFiles(dir), {})
         Dim preview = 0
-        Show(Function(s As RptSize) s.BtnLrg, Sub(r)
-                                       preview = Pages(r)
-                                       r.BtnPrint.PerformClick()
-                                   End Sub)
-        Dim text = ""
-        For i = 1 To 60
-            Threading.Thread.Sleep(500)
-            Dim pdf = If(IO.Directory.Exists(dir), IO.Directory.GetFiles(dir, "*.pdf").Except(before).FirstOrDefault(), Nothing)
-            If pdf Is Nothing Then Continue For
-            Dim p = Process.Start(New ProcessStartInfo("pdftotext", $"""{pdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            text = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            If p.ExitCode = 0 Then Exit For
+        Dim pdf = Printed(Sub(r) preview = Pages(r))
+        Assert.Equal(preview, pdf.Length)
+        Assert.Contains("Skills Assessment", pdf.First())
+        Assert.Contains("Compiled using", pdf.Last())
+    End Sub
+
+    <Fact>
+    Public Sub WritingTooLongForItsPageGoesOnInOrder()
+        ' Section 1 with a first writing task longer than a page, then the guide's section 3.
+        Assessment.Begin()
+        Dim answer = String.Join(" ", Enumerable.Range(1, 2000).Select(Function(i) $"w{i}"))
+        Assessment.Send("01", "029", "032|[l1!]Learn to weld[l2!]Take a course[l3!]Good with tools", "07Instructions/" & answer, "08Email/Hi/Bye")
+        Assessment.Section3()
+        Dim text = String.Join("", Printed(Sub(r)
+                                           End Sub))
+        Dim last = text.IndexOf("w2000"), following = text.IndexOf("Writing task 2")
+        Assert.True(last > 0 And following > last, $"w2000 at {last}, the next task at {following}")
+    End Sub
+
+    <Fact>
+    Public Sub TheSection1MapDrawsTheBenchmarkOnTheScoresScale()
+        ' The industry's default course asks level 2 of learning, writing and speaking; the walk
+        ' scores writing and speaking at level 1.
+        Assessment.Start()
+        Dim courses = IO.Path.Combine(FrmMenu.DataRoot, "courses")
+        IO.Directory.CreateDirectory(courses)
+        Call <course><code>MIN1</code><name>Drilling</name><ind>Mining</ind><default>true</default><lrg>Level 2</lrg><rdg>None</rdg>
+                 <wtg>Level 2</wtg><ocm>Level 2</ocm><num>None</num><dig>None</dig></course>.Save(IO.Path.Combine(courses, "MIN1.crs"))
+        Assessment.Send("00|Kim|Guide|1/1/2025||Mining|F")
+        Assessment.Section1()
+        Assessment.Section2()
+        Assessment.Section3()
+        Dim pages As Bitmap() = {}
+        Show(Function(s As RptSize) s.BtnLrg, Sub(r) pages = Preview(r))
+        ' The preview's map page, and the map exports draw.
+        For Each map In {pages.OrderByDescending(Function(p) Runs(p, 3).Max()).First(), Artist.DrawSection1Map(800, 600)}
+            Dim dots = Runs(map, 3), dashes = Runs(map, 15)
+            Assert.True(Array.IndexOf(dots, dots.Max()) < Array.IndexOf(dashes, dashes.Max()), "the level 2 benchmark lies above the level 1 scores")
         Next
-        Dim printed = text.TrimEnd(ChrW(12)).Split(ChrW(12))
-        Assert.Equal(preview, printed.Length)
-        Assert.Contains("Skills Assessment", printed.First())
-        Assert.Contains("Compiled using", printed.Last())
+    End Sub
+
+    <Fact>
+    Public Sub ActivityPicturesCarryTheirOwnMarksAndKeepTheirColours()
+        ' Section 3 before section 2, so the guide's rows come first in History; a Custom report
+        ' of every part but the maps (the section 2 map fails when History starts with another section).
+        Assessment.Begin()
+        Assessment.Section1()
+        Assessment.Section3()
+        Assessment.Section2()
+        Global.CALRENO.My.MyProject.Forms.Settings.ChkMap.Checked = False
+        Dim shown = ""
+        Show(Function(s As RptSize) s.BtnCust, Sub(r)
+                                       shown = Marks(Preview(r))
+                                       Try ' the report's greyscale switch, redrawn
+                                           Report.Greyscale = True
+                                           r.BtnContent.PerformClick()
+                                           r.PrevReport.Refresh()
+                                       Finally
+                                           Report.Greyscale = False
+                                       End Try
+                                   End Sub)
+        Assert.Equal(String.Concat(LLN4U.History.Where(Function(h) h(5) = 2).Select(Function(h) If(CBool(h(1)), "T", "C"))), shown)
+        ' The guide's pictures shown in grey keep their colours.
+        Assert.All(LLN4U.History.Where(Function(h) h(5) = 3), Sub(h) Assert.Contains(Pixels(h(4)), Function(p) Color.FromArgb(p).R <> Color.FromArgb(p).B))
     End Sub
 End Class
