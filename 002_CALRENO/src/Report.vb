@@ -3029,7 +3029,7 @@ Public Class Report
         End If
 
         DocLrg.PrinterSettings.PrinterName = "Microsoft Print to PDF"
-        If DocReport.PrinterSettings.IsValid Then
+        If DocLrg.PrinterSettings.IsValid Then
             DocLrg.Print()
             Exit Sub
         End If
@@ -3051,7 +3051,7 @@ Public Class Report
         End If
 
         DocWtg.PrinterSettings.PrinterName = "Microsoft Print to PDF"
-        If DocReport.PrinterSettings.IsValid Then
+        If DocWtg.PrinterSettings.IsValid Then
             DocWtg.Print()
             Exit Sub
         End If
