@@ -106,6 +106,7 @@ DrawScorePoint:
                     Dim block As New Rectangle(CurrentX, CurrentY - HGT, PerSkillW, HGT)
                     Dim BlockBrush As Drawing2D.LinearGradientBrush = GetBlockColour(n, block)
                     g.FillRectangle(BlockBrush, block)
+                    BlockBrush.Dispose()
                 End If
                 ' A benchmark line is drawn only when the report option is ticked, a course is set
                 ' and that skill's benchmark is non-zero. BenchmarkScores must have at least as
@@ -342,6 +343,7 @@ SkillsSection:
                     Dim block As New Rectangle(CurrentX, CurrentY - HGT, PerSkillW, HGT)
                     Dim BlockBrush As Drawing2D.LinearGradientBrush = My.Forms.Report.GetSkillColour(skill, block)
                     g.FillRectangle(BlockBrush, block)
+                    BlockBrush.Dispose()
                 End If
                 CurrentX += PerSkillW + rightmargin
             Next
@@ -485,6 +487,7 @@ IncrementedSection:
                 End Select
 
                 g.FillRectangle(grad, Rec)
+                grad.Dispose()
                 g.DrawRectangle(RectPen, Rec)
 
             Next 'shape

@@ -391,7 +391,7 @@ Public Class Report
             Dim CActivty As Int16 = 0
 
             ' Text left over from the previous page prints before any step runs. If it still does
-            ' not fit, only the characters that fit are drawn and the page ends at once.
+            ' not fit, only the characters that fit are drawn and the page ends after its footer.
             ' ProgressData is left untouched, so the steps resume only after the leftover text has
             ' all been printed.
             If Not String.IsNullOrEmpty(Overflow) Then 'there is leftover text due to limited page space. print this text
@@ -408,7 +408,7 @@ Public Class Report
                     e.HasMorePages = True
 
                     pageNo += 1
-                    Exit Sub
+                    GoTo PageFooter
                 Else 'it fits
                     Dim CContRec As New RectangleF(PageBottom, YPos, PrintContentWidth, CSz.Height)
                     e.Graphics.DrawString(Overflow, QFont, FontBlk, CContRec)
@@ -1038,7 +1038,7 @@ Public Class Report
                         IndPt = FindIndicators(SkillTitle)
 
                         Dim ActivityTxt As String = $"{CandidateName}'s Writing activity:{vbNewLine}{CleanWritingTask()}"
-                        If ActivityTxt = "" Then
+                        If CleanWritingTask() = "" Then
                             ActivityTxt = "Did not do a writing task."
                         Else
                             ActivityTxt &= $"{vbNewLine}{vbNewLine}{GuideName}'s notes:{vbNewLine}{AssessorNotes(2)}"
@@ -1891,7 +1891,7 @@ Public Class Report
             Loop
 
 
-
+PageFooter:
             Dim PageRecW As Single = 150
             Dim PageRecH As Single = 50
             Dim FootMargin As Single = 50
@@ -2557,7 +2557,7 @@ Public Class Report
 
         Dim TotalSkillTxt As String = LvlToTxt(TotalSkillScore)
         Select Case TotalSkillTxt
-            Case "Not assessed"
+            Case "not assessed"
                 Result &= $" Overall, there was not enought data to assign {CandidateName} with a {skillname} score."
             Case "no score"
                 Result &= $" This brings {CandidateName}'s overall {skillname} level to below pre-1."
@@ -2634,7 +2634,7 @@ Public Class Report
 
         Dim TotalSkillTxt As String = LvlToTxt(MinimumS)
         Select Case TotalSkillTxt
-            Case "Not assessed"
+            Case "not assessed"
                 Result &= $" Overall, there was not enought data to assign {CandidateName} with a {ThisSkill} score."
             Case "no score"
                 Result &= $" This brings {CandidateName}'s overall {ThisSkill} level to below pre-1."
