@@ -106,6 +106,7 @@ DrawScorePoint:
                     Dim block As New Rectangle(CurrentX, CurrentY - HGT, PerSkillW, HGT)
                     Dim BlockBrush As Drawing2D.LinearGradientBrush = GetBlockColour(n, block)
                     g.FillRectangle(BlockBrush, block)
+                    BlockBrush.Dispose()
                 End If
                 ' A benchmark line is drawn only when the report option is ticked, a course is set
                 ' and that skill's benchmark is non-zero. BenchmarkScores must have at least as
@@ -342,6 +343,7 @@ SkillsSection:
                     Dim block As New Rectangle(CurrentX, CurrentY - HGT, PerSkillW, HGT)
                     Dim BlockBrush As Drawing2D.LinearGradientBrush = My.Forms.Report.GetSkillColour(skill, block)
                     g.FillRectangle(BlockBrush, block)
+                    BlockBrush.Dispose()
                 End If
                 CurrentX += PerSkillW + rightmargin
             Next
@@ -485,6 +487,7 @@ IncrementedSection:
                 End Select
 
                 g.FillRectangle(grad, Rec)
+                grad.Dispose()
                 g.DrawRectangle(RectPen, Rec)
 
             Next 'shape
@@ -515,9 +518,8 @@ Section1Lines:
                 ' the headers drawn below.
                 Dim x1 As Single = (XPos(n) * Unit) + (Unit + x)
                 Dim y1 As Single = y + MainH - (Score * UnitH)
-                ' The benchmark value is used as a row count directly, without the +2 or +3 shift
-                ' applied to Score.
-                Dim y11 As Single = y + MainH - (BSS * UnitH)
+                ' LevelToY gives the benchmark the same +2 or +3 shift applied to Score.
+                Dim y11 As Single = y + MainH - (Report.LevelToY(BSS) * UnitH)
                 Dim w2 As Single = Wid(n) * Unit
                 g.DrawLine(FramePen, x1, y1, w2 + x1, y1)
                 g.DrawLine(HeaderPen, x1, y11, w2 + x1, y11)
