@@ -200,15 +200,15 @@ Public Class ReportTests
 
     <Fact>
     Public Sub WritingTooLongForItsPageGoesOnInOrder()
-        ' Section 1 with a first writing task longer than a page, then the guide's section 3.
+        ' Section 1 with a first writing task of two long lines, too long for the rest of its page, then the guide's section 3.
         Assessment.Begin()
-        Dim answer = String.Join(" ", Enumerable.Range(1, 2000).Select(Function(i) $"w{i}"))
+        Dim answer = String.Join(" ", Enumerable.Range(1, 250).Select(Function(i) $"a{i}")) & " \n " & String.Join(" ", Enumerable.Range(1, 400).Select(Function(i) $"w{i}"))
         Assessment.Send("01", "029", "032|[l1!]Learn to weld[l2!]Take a course[l3!]Good with tools", "07Instructions/" & answer, "08Email/Hi/Bye")
         Assessment.Section3()
         Dim text = String.Join("", Printed(Sub(r)
                                            End Sub))
-        Dim last = text.IndexOf("w2000"), following = text.IndexOf("Writing task 2")
-        Assert.True(last > 0 And following > last, $"w2000 at {last}, the next task at {following}")
+        Dim last = text.IndexOf("w400"), following = text.IndexOf("Writing task 2")
+        Assert.True(last > 0 And following > last, $"w400 at {last}, the next task at {following}")
     End Sub
 
     <Fact>
