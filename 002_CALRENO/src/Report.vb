@@ -770,10 +770,10 @@ Public Class Report
                         Dim HMrg As Single = BoxWt / 2
                         Dim XListBuilder As New List(Of Int16)
                         Dim YListBuilder As New List(Of Int16)
-                        ' Only the leading run of section 2 entries in History is plotted; the
-                        ' loop stops at the first entry from any other section.
+                        ' Only the section 2 entries in History are plotted; entries from any
+                        ' other section are passed over.
                         For Each Attempt As Object() In History
-                            If Attempt(5) <> 2 Then Exit For 'if not section 2, stop
+                            If Attempt(5) <> 2 Then Continue For 'if not section 2, skip
                             ' IndicatorToSkillInd is 1-based, which skips the label column. Adding
                             ' half a box centres the mark in its skill column.
                             Dim X As Single = (IndicatorToSkillInd(Attempt(3)) * BoxWt) + PageBottom + HMrg

@@ -236,12 +236,11 @@ Public Class ReportTests
     <Fact>
     Public Sub ActivityPicturesCarryTheirOwnMarksAndKeepTheirColours()
         ' Section 3 before section 2, so the guide's rows come first in History; a Custom report
-        ' of every part but the maps (the section 2 map fails when History starts with another section).
+        ' of every part, the maps too.
         Assessment.Begin()
         Assessment.Section1()
         Assessment.Section3()
         Assessment.Section2()
-        Global.CALRENO.My.MyProject.Forms.Settings.ChkMap.Checked = False
         Dim shown = ""
         Show(Function(s As RptSize) s.BtnCust, Sub(r)
                                        shown = Marks(Preview(r))
