@@ -17,7 +17,7 @@ Public Class FrmInstall
 
     Private Version As String = "3.0"
 
-    Private ErrorShown = ""
+    Private TransferError = ""
 
     Private HasTransferred = False
 
@@ -71,7 +71,6 @@ Public Class FrmInstall
 
 
                     Dim DesktopPath = My.Computer.FileSystem.SpecialDirectories.Desktop
-                    Dim userProfilePath = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)
 
                     Dim MyShortcut
 
@@ -135,7 +134,7 @@ Public Class FrmInstall
 
             DeletePrevious(InstallationFolder)
 
-            ' Started before the worker so the UI thread polls HasTransferred and ErrorShown. The
+            ' Started before the worker so the UI thread polls HasTransferred and TransferError. The
             ' worker never touches controls itself.
             TimerProgress.Start()
 
@@ -176,7 +175,7 @@ Public Class FrmInstall
         Catch ex As Exception
             ' The message is stored, not rethrown. Any non-empty value makes the timer show the
             ' error screen.
-            ErrorShown = ex.Message
+            TransferError = ex.Message
         End Try
 
     End Sub
@@ -301,7 +300,7 @@ Public Class FrmInstall
             End Try
         End If
     End Sub
-    Private Sub FormInstall_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmInstall_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = $"CALRENO installer version {Version}"
         BtnPath.Text = InstallationFolder
         DlgLoc.SelectedPath = BtnPath.Text
@@ -310,7 +309,7 @@ Public Class FrmInstall
     ''' <summary>
     ''' Returns the shortcut's target path, or "" when no shortcut exists.
     ''' </summary>
-    Private Function IsOnStartmenu() As String
+    Private Function GetStartMenuShortcutTarget() As String
         Dim shortcutPath As String = Path.Combine(Environment.GetFolderPath(
                                                   Environment.SpecialFolder.StartMenu), "CALRENO.lnk")
         If File.Exists(shortcutPath) Then
@@ -320,7 +319,7 @@ Public Class FrmInstall
         End If
     End Function
 
-    Private Function IsOnDesktop() As String
+    Private Function GetDesktopShortcutTarget() As String
         Dim shortcutPath As String = Path.Combine(Environment.GetFolderPath(
                                                   Environment.SpecialFolder.Desktop), "CALRENO.lnk")
         If File.Exists(shortcutPath) Then
@@ -357,10 +356,10 @@ Public Class FrmInstall
         If HasTransferred Then
             TimerProgress.Stop()
             ChangeProgress()
-        ElseIf ErrorShown <> "" Then
+        ElseIf TransferError <> "" Then
             TimerProgress.Stop()
 
-            ShowError(ErrorShown)
+            ShowError(TransferError)
         End If
 
     End Sub
