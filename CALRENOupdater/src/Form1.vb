@@ -76,8 +76,7 @@ Public Class Form1
             Throw New IO.FileNotFoundException("The file does not exist.")
         End If
 
-        Dim info As New FileInfo(filePath)
-        Return info.Length
+        Return New FileInfo(filePath).Length
     End Function
 
     Public Async Function RunAllTasks() As Task
