@@ -46,7 +46,7 @@ Class LLN4U
             Dim Level As Short
             Dim Skill As Short
             Dim Skilltxt As String
-            Dim SkillChanged As Short
+            Dim Direction As Short
             LogResult(img, 2)
             ActivityNum0 = CurrentAnswer(0)
             Passed = CurrentAnswer(1)
@@ -54,7 +54,7 @@ Class LLN4U
             Skill = SkillFromIndicator(CurrentAnswer(3))
             ' LogResult has already added the current answer, so FindDirection sees it along with
             ' the earlier entries for this skill.
-            SkillChanged = FindDirection(Skill, Passed)
+            Direction = FindDirection(Skill, Passed)
             Skilltxt = SkillToText(Skill)
             AppendWritingData(CurrentAnswer(9))
             ' ReDim without Preserve allocates a fresh array and leaves the one just added to
@@ -65,8 +65,8 @@ Class LLN4U
             Passed:{Passed}
             Level:{Level}
             Skill:{Skill}
-            Dir:{SkillChanged}")
-            If SkillChanged = 1 Then
+            Dir:{Direction}")
+            If Direction = 1 Then
                 If Passed = True Then
 
                     ' At the last activity of a level, move up while below MaximumLevel; otherwise
@@ -74,23 +74,23 @@ Class LLN4U
                     If IsLastActivity(Skill, Level, ActivityNum0) Then
                         If Level < MaximumLevel(Skill) Then
                             LogDebug("route:1")
-                            Return $"section2.html?js={MakeLvl2Code(Skilltxt, UpLevel(Level, True), 1, SkillChanged, False)}"
+                            Return $"section2.html?js={MakeLvl2Code(Skilltxt, UpLevel(Level, True), 1, Direction, False)}"
                         Else
                             LogDebug("route:2")
-                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level), 1, SkillChanged, True)}"
+                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level), 1, Direction, True)}"
 
                         End If
 
                     Else
                         LogDebug("route:3")
-                        Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(Level), ActivityNum0 + 1, SkillChanged, False)}"
+                        Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(Level), ActivityNum0 + 1, Direction, False)}"
                     End If
                 Else
                     ' Failing while climbing ends the skill, and the next skill starts one level
                     ' below. Example: failing level 1 gives Level - 1 = 0, which FixLevel sends as
                     ' "7".
                     LogDebug("route:4")
-                    Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level - 1), 1, SkillChanged, True)}"
+                    Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level - 1), 1, Direction, True)}"
                 End If
             Else
                 ' Descending: passing the last activity of a level ends the skill at that level,
@@ -99,10 +99,10 @@ Class LLN4U
 
                     If IsLastActivity(Skill, Level, ActivityNum0) Then
                         LogDebug("route:5")
-                        Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level), 1, SkillChanged, True)}"
+                        Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level), 1, Direction, True)}"
                     Else
                         LogDebug("route:6")
-                        Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(Level), ActivityNum0 + 1, SkillChanged, True)}"
+                        Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(Level), ActivityNum0 + 1, Direction, True)}"
                     End If
                 Else
                     ' Descending and failed: retry this skill one enabled level lower. down is in
@@ -114,19 +114,19 @@ Class LLN4U
                         ' minimum level instead.
                         If down = -3 Then
                             LogDebug("route:8")
-                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(MinimumLevel()), 1, SkillChanged, True)}"
+                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(MinimumLevel()), 1, Direction, True)}"
                         Else
                             LogDebug("route:9")
-                            Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(down), 1, SkillChanged, True)}"
+                            Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(down), 1, Direction, True)}"
 
                         End If
                     Else
                         If down = -3 Then
                             LogDebug("route:10")
-                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(MinimumLevel()), 1, SkillChanged, True)}"
+                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(MinimumLevel()), 1, Direction, True)}"
                         End If
                         LogDebug("route:11")
-                        Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(down), 1, SkillChanged, True)}"
+                        Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(down), 1, Direction, True)}"
                     End If
 
                 End If
