@@ -369,14 +369,14 @@ Class LLN4U
             ' overwrite earlier ones. Example: guide 2 at level 3 alone gives "03000".
             Dim w As String() = {"0", "0", "0", "0", "0"}
             For Each act As Object() In History
-                Dim Skill As Short = act(3)
+                Dim Indicator As Short = act(3)
                 Dim Passed As Boolean = act(1)
-                Dim Activity As Short = act(2)
+                Dim Level As Short = act(2)
                 Dim Mode As Short = act(5)
                 Dim Num As Short = act(0)
-                If Mode = 3 And Skill = 5 Then
+                If Mode = 3 And Indicator = 5 Then
                     Try
-                        w(Num - 1) = Activity.ToString
+                        w(Num - 1) = Level.ToString
                     Catch ex As Exception
 
                     End Try
@@ -392,14 +392,14 @@ Class LLN4U
             ' Same as SummariseWriting, for the three speaking guides (indicator 7).
             Dim w As String() = {"0", "0", "0"}
             For Each act As Object() In History
-                Dim Skill As Short = act(3)
+                Dim Indicator As Short = act(3)
                 Dim Passed As Boolean = act(1)
-                Dim Activity As Short = act(2)
+                Dim Level As Short = act(2)
                 Dim Mode As Short = act(5)
                 Dim Num As Short = act(0)
-                If Mode = 3 And Skill = 7 Then
+                If Mode = 3 And Indicator = 7 Then
                     Try
-                        w(Num - 1) = Activity.ToString
+                        w(Num - 1) = Level.ToString
                     Catch ex As Exception
 
                     End Try
