@@ -428,12 +428,12 @@ Class LLN4U
     ''' <summary>
     ''' purpose is to get a shortened version of skill name from number
     ''' </summary>
-    ''' <param name="Skill"></param>
+    ''' <param name="Indicator"></param>
     ''' <returns></returns>
-    Public Shared Function SkillToShort(Skill) As Object
+    Public Shared Function SkillToShort(Indicator) As Object
         ' Takes an indicator, not a skill. Only Learning, Writing and Oral Communication get a
         ' code; all others give "".
-        Dim s As Short = SkillFromIndicator(Skill)
+        Dim s As Short = SkillFromIndicator(Indicator)
         If s = "1" Then
             Return "LRG"
         ElseIf s = "3" Then
