@@ -192,7 +192,7 @@ Class LLN4U
             Dim ActivityNum0 As Short = Short.Parse($"{Codes(1)}{Codes(2)}")
             Dim Passed As Boolean = (Codes(3) = "1")
             Dim Level As Short = AdjustLevel(Short.Parse(Codes(4)))
-            Dim Skill As Short = Short.Parse($"{Codes(5)}{Codes(6)}")
+            Dim Indicator As Short = Short.Parse($"{Codes(5)}{Codes(6)}")
             Dim Answer As String = split(1) 'user answer need to know what kind of answer (multiple choice, textbox ,etc)
             Dim FieldName As String = split(2)
             Dim FieldData As String = split(3)
@@ -200,7 +200,7 @@ Class LLN4U
             If split.Length > 4 Then
                 writing = split(4)
             End If
-            CurrentAnswer = {ActivityNum0, Passed, Level, Skill, Nothing, mode, Answer, FieldName, FieldData, writing}
+            CurrentAnswer = {ActivityNum0, Passed, Level, Indicator, Nothing, mode, Answer, FieldName, FieldData, writing}
         Catch ex As Exception
             LogDebug($"Error#2: {ex.Message}")
         End Try
@@ -1370,10 +1370,10 @@ Class LLN4U
         Dim ActivityNum0 As Short = Short.Parse($"{Codes(1)}{Codes(2)}")
         Dim Passed As Boolean = (Codes(3) = "1")
         Dim Level As Short = AdjustLevel(Short.Parse(Codes(4)))
-        Dim Skill As Short = Short.Parse($"{Codes(5)}{Codes(6)}")
+        Dim Indicator As Short = Short.Parse($"{Codes(5)}{Codes(6)}")
         Dim Answer As String = split(1) 'user answer need to know what kind of answer (multiple choice, textbox ,etc)
         Dim FieldName As String = split(2)
-        CurrentAnswer = {ActivityNum0, Passed, Level, Skill, Nothing, mode, Answer, FieldName, "", ""}
+        CurrentAnswer = {ActivityNum0, Passed, Level, Indicator, Nothing, mode, Answer, FieldName, "", ""}
     End Sub
     ''' <summary>
     ''' purpose is to work out what the next level should be
