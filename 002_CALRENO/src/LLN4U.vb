@@ -1528,8 +1528,8 @@ Class LLN4U
                 Dim ActivityFileName As String = $"{shortskill}{ActivityLevel}{ActivityNum}"
                 Dim ActivityLocation As String = $"{Root}\content\section2\code\{ActivityFileName}.js"
 
-                Dim HasScenario As String = $"{Root}\content\section2\scenarios\{ActivityFileName}\{ActivityFileName}.js"
-                If File.Exists(ActivityLocation) = True Or File.Exists(HasScenario) = True Then
+                Dim ScenarioLocation As String = $"{Root}\content\section2\scenarios\{ActivityFileName}\{ActivityFileName}.js"
+                If File.Exists(ActivityLocation) = True Or File.Exists(ScenarioLocation) = True Then
                     Return ActivityFileName
                 End If
 
