@@ -743,14 +743,14 @@ Class LLN4U
         ' a lower level means the run is heading down (-1), and one at a higher level means
         ' heading up (1). Example: levels 2 then 1 give -1. When every entry is at the same level,
         ' Passed decides.
-        Dim BestLevel As Integer = 0
+        Dim FirstLevel As Integer = 0
         For Each act As Object() In History
             Dim Skill2 = SkillFromIndicator(act(3))
             If Skill = Skill2 Then
                 Dim l = act(2)
-                Select Case BestLevel
+                Select Case FirstLevel
                     Case 0
-                        BestLevel = l
+                        FirstLevel = l
                     Case > l
                         Return -1
                     Case < l
