@@ -46,7 +46,7 @@ Class LLN4U
             Dim Level As Short
             Dim Skill As Short
             Dim Skilltxt As String
-            Dim SkillChanged As Short
+            Dim Direction As Short
             LogResult(img, 2)
             ActivityNum0 = CurrentAnswer(0)
             Passed = CurrentAnswer(1)
@@ -54,7 +54,7 @@ Class LLN4U
             Skill = SkillFromIndicator(CurrentAnswer(3))
             ' LogResult has already added the current answer, so FindDirection sees it along with
             ' the earlier entries for this skill.
-            SkillChanged = FindDirection(Skill, Passed)
+            Direction = FindDirection(Skill, Passed)
             Skilltxt = SkillToText(Skill)
             AppendWritingData(CurrentAnswer(9))
             ' ReDim without Preserve allocates a fresh array and leaves the one just added to
@@ -65,8 +65,8 @@ Class LLN4U
             Passed:{Passed}
             Level:{Level}
             Skill:{Skill}
-            Dir:{SkillChanged}")
-            If SkillChanged = 1 Then
+            Dir:{Direction}")
+            If Direction = 1 Then
                 If Passed = True Then
 
                     ' At the last activity of a level, move up while below MaximumLevel; otherwise
@@ -74,23 +74,23 @@ Class LLN4U
                     If IsLastActivity(Skill, Level, ActivityNum0) Then
                         If Level < MaximumLevel(Skill) Then
                             LogDebug("route:1")
-                            Return $"section2.html?js={MakeLvl2Code(Skilltxt, UpLevel(Level, True), 1, SkillChanged, False)}"
+                            Return $"section2.html?js={MakeLvl2Code(Skilltxt, UpLevel(Level, True), 1, Direction, False)}"
                         Else
                             LogDebug("route:2")
-                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level), 1, SkillChanged, True)}"
+                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level), 1, Direction, True)}"
 
                         End If
 
                     Else
                         LogDebug("route:3")
-                        Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(Level), ActivityNum0 + 1, SkillChanged, False)}"
+                        Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(Level), ActivityNum0 + 1, Direction, False)}"
                     End If
                 Else
                     ' Failing while climbing ends the skill, and the next skill starts one level
                     ' below. Example: failing level 1 gives Level - 1 = 0, which FixLevel sends as
                     ' "7".
                     LogDebug("route:4")
-                    Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level - 1), 1, SkillChanged, True)}"
+                    Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level - 1), 1, Direction, True)}"
                 End If
             Else
                 ' Descending: passing the last activity of a level ends the skill at that level,
@@ -99,10 +99,10 @@ Class LLN4U
 
                     If IsLastActivity(Skill, Level, ActivityNum0) Then
                         LogDebug("route:5")
-                        Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level), 1, SkillChanged, True)}"
+                        Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(Level), 1, Direction, True)}"
                     Else
                         LogDebug("route:6")
-                        Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(Level), ActivityNum0 + 1, SkillChanged, True)}"
+                        Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(Level), ActivityNum0 + 1, Direction, True)}"
                     End If
                 Else
                     ' Descending and failed: retry this skill one enabled level lower. down is in
@@ -114,19 +114,19 @@ Class LLN4U
                         ' minimum level instead.
                         If down = -3 Then
                             LogDebug("route:8")
-                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(MinimumLevel()), 1, SkillChanged, True)}"
+                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(MinimumLevel()), 1, Direction, True)}"
                         Else
                             LogDebug("route:9")
-                            Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(down), 1, SkillChanged, True)}"
+                            Return $"section2.html?js={MakeLvl2Code(Skilltxt, FixLevel(down), 1, Direction, True)}"
 
                         End If
                     Else
                         If down = -3 Then
                             LogDebug("route:10")
-                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(MinimumLevel()), 1, SkillChanged, True)}"
+                            Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(MinimumLevel()), 1, Direction, True)}"
                         End If
                         LogDebug("route:11")
-                        Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(down), 1, SkillChanged, True)}"
+                        Return $"section2.html?js={MakeLvl2Code(NextSkill(Skill), FixLevel(down), 1, Direction, True)}"
                     End If
 
                 End If
@@ -192,7 +192,7 @@ Class LLN4U
             Dim ActivityNum0 As Short = Short.Parse($"{Codes(1)}{Codes(2)}")
             Dim Passed As Boolean = (Codes(3) = "1")
             Dim Level As Short = AdjustLevel(Short.Parse(Codes(4)))
-            Dim Skill As Short = Short.Parse($"{Codes(5)}{Codes(6)}")
+            Dim Indicator As Short = Short.Parse($"{Codes(5)}{Codes(6)}")
             Dim Answer As String = split(1) 'user answer need to know what kind of answer (multiple choice, textbox ,etc)
             Dim FieldName As String = split(2)
             Dim FieldData As String = split(3)
@@ -200,7 +200,7 @@ Class LLN4U
             If split.Length > 4 Then
                 writing = split(4)
             End If
-            CurrentAnswer = {ActivityNum0, Passed, Level, Skill, Nothing, mode, Answer, FieldName, FieldData, writing}
+            CurrentAnswer = {ActivityNum0, Passed, Level, Indicator, Nothing, mode, Answer, FieldName, FieldData, writing}
         Catch ex As Exception
             LogDebug($"Error#2: {ex.Message}")
         End Try
@@ -369,14 +369,14 @@ Class LLN4U
             ' overwrite earlier ones. Example: guide 2 at level 3 alone gives "03000".
             Dim w As String() = {"0", "0", "0", "0", "0"}
             For Each act As Object() In History
-                Dim Skill As Short = act(3)
+                Dim Indicator As Short = act(3)
                 Dim Passed As Boolean = act(1)
-                Dim Activity As Short = act(2)
+                Dim Level As Short = act(2)
                 Dim Mode As Short = act(5)
                 Dim Num As Short = act(0)
-                If Mode = 3 And Skill = 5 Then
+                If Mode = 3 And Indicator = 5 Then
                     Try
-                        w(Num - 1) = Activity.ToString
+                        w(Num - 1) = Level.ToString
                     Catch ex As Exception
 
                     End Try
@@ -392,14 +392,14 @@ Class LLN4U
             ' Same as SummariseWriting, for the three speaking guides (indicator 7).
             Dim w As String() = {"0", "0", "0"}
             For Each act As Object() In History
-                Dim Skill As Short = act(3)
+                Dim Indicator As Short = act(3)
                 Dim Passed As Boolean = act(1)
-                Dim Activity As Short = act(2)
+                Dim Level As Short = act(2)
                 Dim Mode As Short = act(5)
                 Dim Num As Short = act(0)
-                If Mode = 3 And Skill = 7 Then
+                If Mode = 3 And Indicator = 7 Then
                     Try
-                        w(Num - 1) = Activity.ToString
+                        w(Num - 1) = Level.ToString
                     Catch ex As Exception
 
                     End Try
@@ -428,12 +428,12 @@ Class LLN4U
     ''' <summary>
     ''' purpose is to get a shortened version of skill name from number
     ''' </summary>
-    ''' <param name="Skill"></param>
+    ''' <param name="Indicator"></param>
     ''' <returns></returns>
-    Public Shared Function SkillToShort(Skill) As Object
+    Public Shared Function SkillToShort(Indicator) As Object
         ' Takes an indicator, not a skill. Only Learning, Writing and Oral Communication get a
         ' code; all others give "".
-        Dim s As Short = SkillFromIndicator(Skill)
+        Dim s As Short = SkillFromIndicator(Indicator)
         If s = "1" Then
             Return "LRG"
         ElseIf s = "3" Then
@@ -743,14 +743,14 @@ Class LLN4U
         ' a lower level means the run is heading down (-1), and one at a higher level means
         ' heading up (1). Example: levels 2 then 1 give -1. When every entry is at the same level,
         ' Passed decides.
-        Dim BestLevel As Integer = 0
+        Dim FirstLevel As Integer = 0
         For Each act As Object() In History
             Dim Skill2 = SkillFromIndicator(act(3))
             If Skill = Skill2 Then
                 Dim l = act(2)
-                Select Case BestLevel
+                Select Case FirstLevel
                     Case 0
-                        BestLevel = l
+                        FirstLevel = l
                     Case > l
                         Return -1
                     Case < l
@@ -1370,10 +1370,10 @@ Class LLN4U
         Dim ActivityNum0 As Short = Short.Parse($"{Codes(1)}{Codes(2)}")
         Dim Passed As Boolean = (Codes(3) = "1")
         Dim Level As Short = AdjustLevel(Short.Parse(Codes(4)))
-        Dim Skill As Short = Short.Parse($"{Codes(5)}{Codes(6)}")
+        Dim Indicator As Short = Short.Parse($"{Codes(5)}{Codes(6)}")
         Dim Answer As String = split(1) 'user answer need to know what kind of answer (multiple choice, textbox ,etc)
         Dim FieldName As String = split(2)
-        CurrentAnswer = {ActivityNum0, Passed, Level, Skill, Nothing, mode, Answer, FieldName, "", ""}
+        CurrentAnswer = {ActivityNum0, Passed, Level, Indicator, Nothing, mode, Answer, FieldName, "", ""}
     End Sub
     ''' <summary>
     ''' purpose is to work out what the next level should be
@@ -1528,8 +1528,8 @@ Class LLN4U
                 Dim ActivityFileName As String = $"{shortskill}{ActivityLevel}{ActivityNum}"
                 Dim ActivityLocation As String = $"{Root}\content\section2\code\{ActivityFileName}.js"
 
-                Dim HasScenario As String = $"{Root}\content\section2\scenarios\{ActivityFileName}\{ActivityFileName}.js"
-                If File.Exists(ActivityLocation) = True Or File.Exists(HasScenario) = True Then
+                Dim ScenarioLocation As String = $"{Root}\content\section2\scenarios\{ActivityFileName}\{ActivityFileName}.js"
+                If File.Exists(ActivityLocation) = True Or File.Exists(ScenarioLocation) = True Then
                     Return ActivityFileName
                 End If
 
