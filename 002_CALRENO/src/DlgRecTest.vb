@@ -49,7 +49,7 @@ Public Class DlgRecTest
         LblRec.Text = "Audio should have played back"
     End Sub
 
-    Private Sub DlgRecTest_Load(sender As Object, e As EventArgs) Handles Me.Closing
+    Private Sub DlgRecTest_Closing(sender As Object, e As EventArgs) Handles Me.Closing
         Timer.Stop()
         ' The form is shown again as it is, so it is reset for the next opening.
         LblRec.Text = "Press to record"

@@ -1,6 +1,6 @@
 Public Class FrmPrinter
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles BtnInstall.Click
+    Private Sub BtnInstall_Click(sender As Object, e As EventArgs) Handles BtnInstall.Click
         Close()
         ' Opens the converter list in the default browser.
         Process.Start("https://www.pdfhelp.example/CALRENO/pdfList.html")
