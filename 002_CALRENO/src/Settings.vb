@@ -285,8 +285,7 @@ Public Class Settings
         ' vbCrLf & "previous_activities". Removing the CrLf then yields the element name.
         path = path.Replace(vbCrLf, "")
         Dim RouteArray() As String = path.Split(">"c)
-        Dim len As Integer = RouteArray.Length
-        Select Case len
+        Select Case RouteArray.Length
             Case 3
                 ' Each step takes the first matching descendant, so a path with no match throws
                 ' ArgumentOutOfRangeException, which is not caught here. Paths with more than
@@ -322,10 +321,10 @@ Public Class Settings
     End Sub
 
     Private Sub ChkBrkInd_CheckedChanged(sender As Object, e As EventArgs) Handles ChkBrkInd.CheckedChanged
-        Dim BrkSk As Boolean = ChkBrkInd.Checked
-        ChkBrkIndOverview.Enabled = BrkSk
-        ChkBrkIndComments.Enabled = BrkSk
-        ChkBrkIndRef.Enabled = BrkSk
+        Dim BrkInd As Boolean = ChkBrkInd.Checked
+        ChkBrkIndOverview.Enabled = BrkInd
+        ChkBrkIndComments.Enabled = BrkInd
+        ChkBrkIndRef.Enabled = BrkInd
     End Sub
 
     ''' <summary>
@@ -410,23 +409,23 @@ Public Class Settings
     ''' them.
     ''' </summary>
     Private Sub ChkS1_CheckedChanged(sender As Object, e As EventArgs) Handles ChkS1.CheckedChanged
-        Dim NaV As Boolean = ChkS1.Checked
-        CheckSpkAct.Enabled = NaV
-        CheckSpkAct.Checked = NaV
-        ChkLrgPlan.Enabled = NaV
-        ChkLrgPlan.Checked = NaV
+        Dim SectOn As Boolean = ChkS1.Checked
+        CheckSpkAct.Enabled = SectOn
+        CheckSpkAct.Checked = SectOn
+        ChkLrgPlan.Enabled = SectOn
+        ChkLrgPlan.Checked = SectOn
     End Sub
 
     Private Sub ChkS2_CheckedChanged(sender As Object, e As EventArgs) Handles ChkS2.CheckedChanged
-        Dim NaV As Boolean = ChkS2.Checked
-        ChkRepAssCand.Checked = NaV
-        ChkRepAssCand.Enabled = NaV
+        Dim SectOn As Boolean = ChkS2.Checked
+        ChkRepAssCand.Checked = SectOn
+        ChkRepAssCand.Enabled = SectOn
     End Sub
 
     Private Sub ChkS3_CheckedChanged(sender As Object, e As EventArgs) Handles ChkS3.CheckedChanged
-        Dim NaV As Boolean = ChkS3.Checked
-        ChkRepAssAss.Checked = NaV
-        ChkRepAssAss.Enabled = NaV
+        Dim SectOn As Boolean = ChkS3.Checked
+        ChkRepAssAss.Checked = SectOn
+        ChkRepAssAss.Enabled = SectOn
     End Sub
 
 End Class
