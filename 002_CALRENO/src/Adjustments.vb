@@ -171,8 +171,8 @@ Public Class Adjustments
     ''' the stored level, so this table must follow the item order set in the designer. A row
     ''' outside 0 to 7 stores 0.
     ''' </summary>
-    Private Function CbxIndToLvl(ByVal lvl As Byte) As Short
-        Select Case lvl
+    Private Function CbxIndToLvl(ByVal i As Byte) As Short
+        Select Case i
             Case 7
                 Return 0
             Case 6

@@ -144,11 +144,10 @@ Public Class DlgExport
 
         ' Open dialog and change name
         If DlgSave.ShowDialog = DialogResult.OK Then
-            Dim oldDir = Path.GetDirectoryName(DlgSave.FileName)
             ' GetDirectoryName keeps the trailing backslash only for a root such as "C:\", so it
             ' is trimmed to keep the "dir\name" form. For example, "C:\x.pdf" gives "C:" and
             ' "x.pdf", which rebuild to "C:\x.pdf".
-            FileDir = oldDir.TrimEnd("\"c)
+            FileDir = Path.GetDirectoryName(DlgSave.FileName).TrimEnd("\"c)
             FileName = DlgSave.FileName.Replace(FileDir, "").TrimStart("\"c)
             ' The extension checks here and in ExportReport are for lower case, as the dropdown writes it.
             FileName = FileName.Remove(FileName.Length - Path.GetExtension(FileName).Length) & Path.GetExtension(FileName).ToLower()
@@ -379,12 +378,10 @@ Public Class DlgExport
     '
     Private Sub TimerProgress_Tick(sender As Object, e As EventArgs) Handles TimerProgress.Tick
         If TimerMode = "wav" Then
-            Dim filePath As String = BtnLoc.Text
-            Dim fileInfo As New FileInfo(filePath)
-            Dim fileSize As Integer = fileInfo.Length
+            Dim fileInfo As New FileInfo(BtnLoc.Text)
 
             ' For WAV, the bar shows the current size of the file on disk.
-            PrgExport.Value = fileSize
+            PrgExport.Value = fileInfo.Length
         End If
 
         PrgExport.Refresh()
