@@ -257,7 +257,7 @@ Public Class FrmBenchmarks
         End If
         Return False
     End Function
-    Private Function DocumentMatches2(path As String, clue As String) As Boolean
+    Private Function DocumentMatchesName(path As String, clue As String) As Boolean
         If path.EndsWith(".crs") Then
             Dim doc As XDocument = XDocument.Load(path)
             Dim name As String = doc.Descendants("name").ElementAt(0).Value
@@ -334,7 +334,7 @@ Public Class FrmBenchmarks
     Public Shared Sub ImportBenchmarkSummary()
         Dim files() As String = IO.Directory.GetFiles(String.Format("{0}\courses", FrmMenu.DataRoot))
         For Each file As String In files
-            If FrmBenchmarks.DocumentMatches2(file, CourseName) Then
+            If FrmBenchmarks.DocumentMatchesName(file, CourseName) Then
                 Dim doc As XDocument = XDocument.Load(file)
                 CourseName = FrmBenchmarks.GetValue(doc, "name")
                 BenchmarkSummary = {FrmBenchmarks.TxtToLvl(doc, "lrg"), FrmBenchmarks.TxtToLvl(doc, "rdg"), FrmBenchmarks.TxtToLvl(doc, "wtg"), FrmBenchmarks.TxtToLvl(doc, "ocm"), FrmBenchmarks.TxtToLvl(doc, "num"), FrmBenchmarks.TxtToLvl(doc, "dig")}
@@ -381,7 +381,7 @@ Public Class FrmBenchmarks
                     Dim ind As String = doc.Descendants("ind").ElementAt(0).Value
                     Dim def As Boolean = CBool(doc.Descendants("default").ElementAt(0).Value)
                     If def And ind.ToLower = industry.ToLower Then
-                        BenchmarkStr = SetBenchmarkStr2(file)
+                        BenchmarkStr = SetBenchmarkStrFromFile(file)
                         CourseName = fn
                         ImportBenchmarkSummary()
                         Exit For
@@ -415,7 +415,7 @@ Public Class FrmBenchmarks
         Return Nothing
     End Function
 
-    Public Shared Function CodeMatches(file As String, industry As String) As Boolean
+    Public Shared Function IndustryMatches(file As String, industry As String) As Boolean
         Dim doc As XDocument = XDocument.Load(file)
         Dim ind As String = doc.Descendants("ind").ElementAt(0).Value
         ' Case-sensitive, unlike the industry match in GetDefaultBenchmark.
@@ -429,21 +429,21 @@ Public Class FrmBenchmarks
 
     ''' <summary>
     ''' Same format as SetBenchmarkStr, but written without a trailing pipe, so no Replace is
-    ''' needed. TxtToLvl2 and GetValue2 throw on a missing element instead of falling back.
+    ''' needed. TxtToLvlStrict and GetValueStrict throw on a missing element instead of falling back.
     ''' </summary>
-    Public Shared Function SetBenchmarkStr2(file) As String
+    Public Shared Function SetBenchmarkStrFromFile(file) As String
         Dim str As String = "&bm="
         Dim doc As XDocument = XDocument.Load(file)
-        str += $"{TxtToLvl2(doc, "lrg")}|"
-        str += $"{TxtToLvl2(doc, "rdg")}|"
-        str += $"{TxtToLvl2(doc, "wtg")}|"
-        str += $"{TxtToLvl2(doc, "ocm")}|"
-        str += $"{TxtToLvl2(doc, "num")}|"
-        str += $"{TxtToLvl2(doc, "dig")}"
-        str += $"&cn={GetValue2(doc, "code")} - {GetValue2(doc, "name")}"
+        str += $"{TxtToLvlStrict(doc, "lrg")}|"
+        str += $"{TxtToLvlStrict(doc, "rdg")}|"
+        str += $"{TxtToLvlStrict(doc, "wtg")}|"
+        str += $"{TxtToLvlStrict(doc, "ocm")}|"
+        str += $"{TxtToLvlStrict(doc, "num")}|"
+        str += $"{TxtToLvlStrict(doc, "dig")}"
+        str += $"&cn={GetValueStrict(doc, "code")} - {GetValueStrict(doc, "name")}"
         Return str
     End Function
-    Public Shared Function GetValue2(doc As XDocument, str As String) As String
+    Public Shared Function GetValueStrict(doc As XDocument, str As String) As String
         Return doc.Descendants(str).ElementAt(0).Value
     End Function
 
@@ -507,7 +507,7 @@ Public Class FrmBenchmarks
         Return ""
     End Function
 
-    Public Shared Function TxtToLvl2(doc As XDocument, ref As String) As Short
+    Public Shared Function TxtToLvlStrict(doc As XDocument, ref As String) As Short
         Dim criterion As String = doc.Descendants(ref).ElementAt(0).Value
         Select Case criterion
             Case "Level 4" : Return 4
