@@ -139,8 +139,7 @@ Public Class FrmBenchmarks
     End Sub
 
     Private Function GetImageIndex(IndNode As Byte, codeA As String) As Byte
-        Dim codeB As String = Defaults(IndNode)
-        If codeA = codeB Then Return 6
+        If codeA = Defaults(IndNode) Then Return 6
         Return 7
     End Function
 
@@ -484,8 +483,7 @@ Public Class FrmBenchmarks
                     xel.First.Value = stat
                 Else
                     ' Files without a default element get one appended to the root.
-                    Dim newElement As New XElement("default", stat)
-                    doc.Root.Add(newElement)
+                    doc.Root.Add(New XElement("default", stat))
                 End If
                 ' Only the first file whose "code - name" matches is rewritten.
                 doc.Save(file)
@@ -495,13 +493,12 @@ Public Class FrmBenchmarks
     End Sub
 
     Private Function ExtractCode() As String
-        Dim file_name As String = TrBenchmark.SelectedNode.Text
+        Dim cn As String = TrBenchmark.SelectedNode.Text
         Dim file() As String = IO.Directory.GetFiles(String.Format("{0}\courses", FrmMenu.DataRoot))
         For Each item As String In file
-            If DocumentMatches(item, file_name) Then
+            If DocumentMatches(item, cn) Then
                 Dim doc As XDocument = XDocument.Load(item)
-                Dim original_code As String = GetValue(doc, "code")
-                Return original_code
+                Return GetValue(doc, "code")
             End If
         Next
         Return ""
