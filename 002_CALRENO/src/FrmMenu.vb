@@ -43,7 +43,7 @@ Public Class FrmMenu
     End Function
 
     '............................TRANSFERRING DATA BETWEEN...................................................
-    Private Sub WebView21_Loaded(sender As Object, e As EventArgs) Handles MainScreen.NavigationCompleted
+    Private Sub MainScreen_NavigationCompleted(sender As Object, e As EventArgs) Handles MainScreen.NavigationCompleted
         TransportCargo()
     End Sub
     Private Sub TransportCargo()
@@ -62,7 +62,7 @@ Public Class FrmMenu
         End Try
 
     End Sub
-    Private Sub WebView21_WebMessageReceived(sender As Object, e As CoreWebView2WebMessageReceivedEventArgs) Handles MainScreen.WebMessageReceived
+    Private Sub MainScreen_WebMessageReceived(sender As Object, e As CoreWebView2WebMessageReceivedEventArgs) Handles MainScreen.WebMessageReceived
         Dim msg As String = e.TryGetWebMessageAsString()
         LogDebug("msg: '" & msg & "'")
 
