@@ -244,7 +244,7 @@ Public Class FrmMenu
 
                     SetCurrentAnswer(msg, 2)
                     Me.BtnNext.Enabled = True
-                    If GoNext Then NextActiviy()
+                    If GoNext Then GoToNextActivity()
 
                 Case "2" 'RELATING TO THE ASSESSOR SIDE
                     LoadAssessment()
@@ -261,7 +261,7 @@ Public Class FrmMenu
                             ' empty.
                             If LearningPlan = "[l1!]" Then LearningPlan = ""
                             ' Guides are offered in a fixed order: learning plan, then writing,
-                            ' then speaking, else the results; NextActiviy follows the same order.
+                            ' then speaking, else the results; GoToNextActivity follows the same order.
                             If LearningPlan <> "" Then
                                 Dim code = "section3/section3.html?js=LRG01"
                                 PrepareCargo(code)
@@ -329,7 +329,7 @@ Public Class FrmMenu
                     Select Case msg.Chars(1)
                         Case "1"
                             ' AssessorNotes(0) names the guide a note belongs to; while it is set,
-                            ' NextActiviy follows the guide order instead of the normal flow.
+                            ' GoToNextActivity follows the guide order instead of the normal flow.
                             AssessorNotes(0) = "LRG"
                             AssessorNotes(1) = msg.Substring(2)
                         Case "2"
@@ -472,7 +472,7 @@ Public Class FrmMenu
 
 
         Try
-            ' Every navigation clears the note owner, so the guide-order branch in NextActiviy
+            ' Every navigation clears the note owner, so the guide-order branch in GoToNextActivity
             ' only applies until the next page change.
             AssessorNotes(0) = ""
             txt = AdjustPath(txt)
@@ -913,12 +913,12 @@ Public Class FrmMenu
     End Sub
 
     Private Sub BtnNext_Click(sender As Object, e As EventArgs) Handles BtnNext.Click
-        NextActiviy()
+        GoToNextActivity()
 
 
     End Sub
 
-    Private Sub NextActiviy()
+    Private Sub GoToNextActivity()
         ' Nothing advances unless the autosave succeeds; AutoSave shows the reason when it fails.
         If AutoSave() = False Then Exit Sub
         If AssessorNotes(0) = "" Then
