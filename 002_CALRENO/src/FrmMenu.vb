@@ -1142,30 +1142,30 @@ Public Class FrmMenu
 
             Select Case ActivityMode
                 Case 2
-                    Dim newActiviy = PreviousActivity()
+                    Dim newActivity = PreviousActivity()
                     ' "[mnu]" means there is nothing earlier to return to, so the menu is shown.
-                    If newActiviy = "[mnu]" Then
-                        newActiviy = SetMenuStatus()
+                    If newActivity = "[mnu]" Then
+                        newActivity = SetMenuStatus()
                         Me.BtnNext.Enabled = False
                         Me.BtnBack.Enabled = False
                     Else
-                        newActiviy = "section2/" & newActiviy
+                        newActivity = "section2/" & newActivity
                     End If
-                    ChangeActivity(newActiviy, True)
+                    ChangeActivity(newActivity, True)
                 Case 3
-                    Dim newActiviy = PreviousGuide()
-                    If newActiviy = "[mnu]" Then
-                        newActiviy = SetMenuStatus()
+                    Dim newActivity = PreviousGuide()
+                    If newActivity = "[mnu]" Then
+                        newActivity = SetMenuStatus()
                         Me.BtnNext.Enabled = False
                         Me.BtnBack.Enabled = False
                     Else
-                        newActiviy = "section3/section3.html?js=" & newActiviy
+                        newActivity = "section3/section3.html?js=" & newActivity
                         Me.BtnNext.Enabled = True
                     End If
                     ' Cargo is prepared before navigating and kept, so the earlier guide receives
                     ' its content on load.
-                    PrepareCargo(newActiviy)
-                    ChangeActivity(newActiviy, False)
+                    PrepareCargo(newActivity)
+                    ChangeActivity(newActivity, False)
             End Select
 
         Catch ex As Exception
