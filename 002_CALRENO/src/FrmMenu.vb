@@ -370,8 +370,7 @@ Public Class FrmMenu
     ''' An unrecognised level falls back to "some".
     ''' </summary>
     Function SetExplanation(v As Char)
-        Dim temp = v
-        Select Case temp
+        Select Case v
             Case "0"
                 Return "none"
             Case "1"
@@ -1530,8 +1529,7 @@ Public Class FrmMenu
     ''' </summary>
     Public Async Sub CheckForUpdates()
         Try
-            Dim Fsh = Await Task.Run(Function() WebFunctions.FetchDataFromUrl(My.Settings.LatestVersionAddress))
-            Dim LatestVersion As String = Fsh
+            Dim LatestVersion As String = Await Task.Run(Function() WebFunctions.FetchDataFromUrl(My.Settings.LatestVersionAddress))
             If OfflineStorage.IsNewerVersion(LatestVersion, Version.Replace("B", "")) Then
                 With FrmUpdate
                     .TxtUpdate.Text = .TxtUpdate.Text.Replace("<v>", LatestVersion)
