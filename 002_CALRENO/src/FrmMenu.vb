@@ -1105,7 +1105,7 @@ Public Class FrmMenu
         Return 0
     End Function
 
-    Private Sub Btn_Disabled(sender As Object, e As EventArgs) Handles BtnNext.EnabledChanged, BtnBack.EnabledChanged, BtnSave.EnabledChanged
+    Private Sub Btn_EnabledChanged(sender As Object, e As EventArgs) Handles BtnNext.EnabledChanged, BtnBack.EnabledChanged, BtnSave.EnabledChanged
         If sender.Enabled Then
             ' These colours match those set in FrmMenu_Load.
             sender.BackColor = Color.FromArgb(&HEF, &HE4, &HD0)
