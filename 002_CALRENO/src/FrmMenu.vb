@@ -627,15 +627,15 @@ Public Class FrmMenu
 
                                                          writer.Write(LearningPlan)
                                                          writer.Write(WritingTask)
-                                                         writer.Write(Boolean.Parse(FinishedSection1))
-                                                         writer.Write(Boolean.Parse(FinishedSection2))
+                                                         writer.Write(FinishedSection1)
+                                                         writer.Write(FinishedSection2)
                                                          ' Stored plus one so that -1, meaning no speaking
                                                          ' result, fits in an unsigned Byte; -1 is written as
                                                          ' 0, 3 as 4.
                                                          writer.Write(Byte.Parse(HighestSpeaking + 1))
-                                                         writer.Write(Byte.Parse(HighestLearning))
+                                                         writer.Write(HighestLearning)
 
-                                                         writer.Write(Byte.Parse(ActivityMode))
+                                                         writer.Write(ActivityMode)
 
                                                          '******AUDIO FILES SECTION******
 
@@ -646,7 +646,7 @@ Public Class FrmMenu
                                                          Dim samplesLength As Integer = Recording.StoredRecording.Length
                                                          If samplesLength > 0 Then
                                                              writer.Write(True)
-                                                             writer.Write(Integer.Parse(samplesLength))
+                                                             writer.Write(samplesLength)
                                                              writer.Write(Recording.StoredRecording)
                                                          Else
                                                              writer.Write(False)
@@ -690,7 +690,7 @@ Public Class FrmMenu
                                                                  ' usable.
                                                                  Dim tempBMP As New Bitmap(bmp)
                                                                  Dim bytes() = BmpToBytes(tempBMP)
-                                                                 writer.Write(Integer.Parse(bytes.Length))
+                                                                 writer.Write(bytes.Length)
                                                                  writer.Write(bytes)
 
                                                              End If
