@@ -10,7 +10,7 @@ Public Class FrmConsole
     Private Sub BtnExport_Click(sender As Object, e As EventArgs)
         If DlgDebug.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim Path As String = DlgDebug.SelectedPath
-            Dim MsgboxText As String = "Activity History"
+            Dim HistoryText As String = "Activity History"
             Dim CountInt As Integer = 1
 
             'Export recording
@@ -25,7 +25,7 @@ Public Class FrmConsole
                 Dim Indicator As Short = ActivityAttempt(3)
                 Dim Screenshot As Image = ActivityAttempt(4)
 
-                MsgboxText = MsgboxText & $"{vbNewLine}{vbNewLine}Activity {CountInt}:{vbNewLine}Skill: {SkillFromIndicator(Indicator)} {LevelToTxt(Level)}.{Indicator}{vbNewLine}Result: {BooleanToPass(Result)}"
+                HistoryText = HistoryText & $"{vbNewLine}{vbNewLine}Activity {CountInt}:{vbNewLine}Skill: {SkillFromIndicator(Indicator)} {LevelToTxt(Level)}.{Indicator}{vbNewLine}Result: {BooleanToPass(Result)}"
 
                 ' CountInt starts at 1, so screenshot file names match the activity numbers in the
                 ' text file.
@@ -33,7 +33,7 @@ Public Class FrmConsole
                 CountInt += 1
             Next
 
-            File.WriteAllText($"{Path}\Activity history.txt", MsgboxText)
+            File.WriteAllText($"{Path}\Activity history.txt", HistoryText)
             File.WriteAllText($"{Path}\Learning plan.txt", LLN4U.LearningPlan)
 
             MsgBox("Saved", MsgBoxStyle.Information)
