@@ -43,7 +43,7 @@ Public Class FrmMenu
     End Function
 
     '............................TRANSFERRING DATA BETWEEN...................................................
-    Private Sub WebView21_Loaded(sender As Object, e As EventArgs) Handles MainScreen.NavigationCompleted
+    Private Sub MainScreen_NavigationCompleted(sender As Object, e As EventArgs) Handles MainScreen.NavigationCompleted
         TransportCargo()
     End Sub
     Private Sub TransportCargo()
@@ -62,7 +62,7 @@ Public Class FrmMenu
         End Try
 
     End Sub
-    Private Sub WebView21_WebMessageReceived(sender As Object, e As CoreWebView2WebMessageReceivedEventArgs) Handles MainScreen.WebMessageReceived
+    Private Sub MainScreen_WebMessageReceived(sender As Object, e As CoreWebView2WebMessageReceivedEventArgs) Handles MainScreen.WebMessageReceived
         Dim msg As String = e.TryGetWebMessageAsString()
         LogDebug("msg: '" & msg & "'")
 
@@ -244,7 +244,7 @@ Public Class FrmMenu
 
                     SetCurrentAnswer(msg, 2)
                     Me.BtnNext.Enabled = True
-                    If GoNext Then NextActiviy()
+                    If GoNext Then GoToNextActivity()
 
                 Case "2" 'RELATING TO THE ASSESSOR SIDE
                     LoadAssessment()
@@ -261,7 +261,7 @@ Public Class FrmMenu
                             ' empty.
                             If LearningPlan = "[l1!]" Then LearningPlan = ""
                             ' Guides are offered in a fixed order: learning plan, then writing,
-                            ' then speaking, else the results; NextActiviy follows the same order.
+                            ' then speaking, else the results; GoToNextActivity follows the same order.
                             If LearningPlan <> "" Then
                                 Dim code = "section3/section3.html?js=LRG01"
                                 PrepareCargo(code)
@@ -329,7 +329,7 @@ Public Class FrmMenu
                     Select Case msg.Chars(1)
                         Case "1"
                             ' AssessorNotes(0) names the guide a note belongs to; while it is set,
-                            ' NextActiviy follows the guide order instead of the normal flow.
+                            ' GoToNextActivity follows the guide order instead of the normal flow.
                             AssessorNotes(0) = "LRG"
                             AssessorNotes(1) = msg.Substring(2)
                         Case "2"
@@ -370,8 +370,7 @@ Public Class FrmMenu
     ''' An unrecognised level falls back to "some".
     ''' </summary>
     Function SetExplanation(v As Char)
-        Dim temp = v
-        Select Case temp
+        Select Case v
             Case "0"
                 Return "none"
             Case "1"
@@ -472,7 +471,7 @@ Public Class FrmMenu
 
 
         Try
-            ' Every navigation clears the note owner, so the guide-order branch in NextActiviy
+            ' Every navigation clears the note owner, so the guide-order branch in GoToNextActivity
             ' only applies until the next page change.
             AssessorNotes(0) = ""
             txt = AdjustPath(txt)
@@ -628,15 +627,15 @@ Public Class FrmMenu
 
                                                          writer.Write(LearningPlan)
                                                          writer.Write(WritingTask)
-                                                         writer.Write(Boolean.Parse(FinishedSection1))
-                                                         writer.Write(Boolean.Parse(FinishedSection2))
+                                                         writer.Write(FinishedSection1)
+                                                         writer.Write(FinishedSection2)
                                                          ' Stored plus one so that -1, meaning no speaking
                                                          ' result, fits in an unsigned Byte; -1 is written as
                                                          ' 0, 3 as 4.
                                                          writer.Write(Byte.Parse(HighestSpeaking + 1))
-                                                         writer.Write(Byte.Parse(HighestLearning))
+                                                         writer.Write(HighestLearning)
 
-                                                         writer.Write(Byte.Parse(ActivityMode))
+                                                         writer.Write(ActivityMode)
 
                                                          '******AUDIO FILES SECTION******
 
@@ -647,7 +646,7 @@ Public Class FrmMenu
                                                          Dim samplesLength As Integer = Recording.StoredRecording.Length
                                                          If samplesLength > 0 Then
                                                              writer.Write(True)
-                                                             writer.Write(Integer.Parse(samplesLength))
+                                                             writer.Write(samplesLength)
                                                              writer.Write(Recording.StoredRecording)
                                                          Else
                                                              writer.Write(False)
@@ -691,7 +690,7 @@ Public Class FrmMenu
                                                                  ' usable.
                                                                  Dim tempBMP As New Bitmap(bmp)
                                                                  Dim bytes() = BmpToBytes(tempBMP)
-                                                                 writer.Write(Integer.Parse(bytes.Length))
+                                                                 writer.Write(bytes.Length)
                                                                  writer.Write(bytes)
 
                                                              End If
@@ -913,12 +912,12 @@ Public Class FrmMenu
     End Sub
 
     Private Sub BtnNext_Click(sender As Object, e As EventArgs) Handles BtnNext.Click
-        NextActiviy()
+        GoToNextActivity()
 
 
     End Sub
 
-    Private Sub NextActiviy()
+    Private Sub GoToNextActivity()
         ' Nothing advances unless the autosave succeeds; AutoSave shows the reason when it fails.
         If AutoSave() = False Then Exit Sub
         If AssessorNotes(0) = "" Then
@@ -1106,7 +1105,7 @@ Public Class FrmMenu
         Return 0
     End Function
 
-    Private Sub Btn_Disabled(sender As Object, e As EventArgs) Handles BtnNext.EnabledChanged, BtnBack.EnabledChanged, BtnSave.EnabledChanged
+    Private Sub Btn_EnabledChanged(sender As Object, e As EventArgs) Handles BtnNext.EnabledChanged, BtnBack.EnabledChanged, BtnSave.EnabledChanged
         If sender.Enabled Then
             ' These colours match those set in FrmMenu_Load.
             sender.BackColor = Color.FromArgb(&HEF, &HE4, &HD0)
@@ -1142,30 +1141,30 @@ Public Class FrmMenu
 
             Select Case ActivityMode
                 Case 2
-                    Dim newActiviy = PreviousActivity()
+                    Dim newActivity = PreviousActivity()
                     ' "[mnu]" means there is nothing earlier to return to, so the menu is shown.
-                    If newActiviy = "[mnu]" Then
-                        newActiviy = SetMenuStatus()
+                    If newActivity = "[mnu]" Then
+                        newActivity = SetMenuStatus()
                         Me.BtnNext.Enabled = False
                         Me.BtnBack.Enabled = False
                     Else
-                        newActiviy = "section2/" & newActiviy
+                        newActivity = "section2/" & newActivity
                     End If
-                    ChangeActivity(newActiviy, True)
+                    ChangeActivity(newActivity, True)
                 Case 3
-                    Dim newActiviy = PreviousGuide()
-                    If newActiviy = "[mnu]" Then
-                        newActiviy = SetMenuStatus()
+                    Dim newActivity = PreviousGuide()
+                    If newActivity = "[mnu]" Then
+                        newActivity = SetMenuStatus()
                         Me.BtnNext.Enabled = False
                         Me.BtnBack.Enabled = False
                     Else
-                        newActiviy = "section3/section3.html?js=" & newActiviy
+                        newActivity = "section3/section3.html?js=" & newActivity
                         Me.BtnNext.Enabled = True
                     End If
                     ' Cargo is prepared before navigating and kept, so the earlier guide receives
                     ' its content on load.
-                    PrepareCargo(newActiviy)
-                    ChangeActivity(newActiviy, False)
+                    PrepareCargo(newActivity)
+                    ChangeActivity(newActivity, False)
             End Select
 
         Catch ex As Exception
@@ -1530,8 +1529,7 @@ Public Class FrmMenu
     ''' </summary>
     Public Async Sub CheckForUpdates()
         Try
-            Dim Fsh = Await Task.Run(Function() WebFunctions.FetchDataFromUrl(My.Settings.LatestVersionAddress))
-            Dim LatestVersion As String = Fsh
+            Dim LatestVersion As String = Await Task.Run(Function() WebFunctions.FetchDataFromUrl(My.Settings.LatestVersionAddress))
             If OfflineStorage.IsNewerVersion(LatestVersion, Version.Replace("B", "")) Then
                 With FrmUpdate
                     .TxtUpdate.Text = .TxtUpdate.Text.Replace("<v>", LatestVersion)
