@@ -426,7 +426,7 @@ IncrementedSection:
             Dim lighter As New SolidBrush(Color.FromArgb(255, 248, 229))
             Dim BlueFade As New SolidBrush(Color.FromArgb(242, 247, 252))
             Dim pinkFade As New SolidBrush(Color.FromArgb(247, 227, 253))
-            Dim sunk As SolidBrush
+            Dim CellBrush As SolidBrush
             Dim LGDiag As New Pen(New SolidBrush(Color.LightGray))
             For i = 1 To numlevels
                 For n = 1 To numSquares
@@ -434,15 +434,15 @@ IncrementedSection:
                     ' speaking. The fills match the header boxes drawn below.
                     Select Case n
                         Case 1
-                            sunk = lighter
+                            CellBrush = lighter
                         Case > 6
-                            sunk = pinkFade
+                            CellBrush = pinkFade
                         Case Else
-                            sunk = BlueFade
+                            CellBrush = BlueFade
                     End Select
                     'blocks
                     Dim block As New Rectangle(newx, newy, Unit, UnitH)
-                    g.FillRectangle(sunk, block)
+                    g.FillRectangle(CellBrush, block)
                     g.DrawRectangle(LGDiag, block)
 
                     newx += Unit
@@ -453,10 +453,10 @@ IncrementedSection:
             'draw spikes
             ' Variable to track x position for data representation
 
-            Dim sunks As Short() = GatherA1scores()
+            Dim A1Scores As Short() = GatherA1scores()
 
             For n = 0 To numSquares - 1
-                Dim SkScore As Short = sunks(n)
+                Dim SkScore As Short = A1Scores(n)
                 ' Shifts the score to a row count up from the grid floor: -2 becomes 1, -1 becomes
                 ' 2, 1 becomes 3, and 4 becomes 6, which is the top row. A score of 0 stays 0 and
                 ' gives a zero-height bar.
@@ -495,7 +495,7 @@ IncrementedSection:
 Section1Lines:
             Dim LProg() As Integer = {1, 5, 7}
             Dim XPos() As Integer = {0, 1, 6}
-            Dim FinalScores() As Short = FindFinalScores(sunks)
+            Dim FinalScores() As Short = FindFinalScores(A1Scores)
             ' Reads FrmBenchmarks.BenchmarkSummary as it stands, since this method does not call
             ' ImportBenchmarkSummary. Indices 0, 2 and 3 are Learning, Writing and Oral in the
             ' order DrawSpikyProfile uses.
@@ -537,15 +537,15 @@ Section1Lines:
                 Dim rect As New Rectangle(x + (LProg2(n) * Unit), y, Unit * XPos2(n), UnitH)
                 Select Case n
                     Case 0
-                        sunk = lighter
+                        CellBrush = lighter
                     Case 1
-                        sunk = BlueFade
+                        CellBrush = BlueFade
                     Case 2
-                        sunk = pinkFade
+                        CellBrush = pinkFade
                 End Select
 
                 Dim txtBox As New RectangleF(rect.X, rect.Y, rect.Width, rect.Height)
-                g.FillRectangle(sunk, rect)
+                g.FillRectangle(CellBrush, rect)
                 g.DrawString(DStr(n), MedFont, plain, txtBox, c)
                 g.DrawRectangle(RectPen, rect)
             Next
