@@ -393,7 +393,7 @@ Benchmark:
 
         'layout vars
         Dim MainH As Single = PageW * 0.5625
-        Dim pointPen As New Font(FrmFont.Fonts(2), FrmFont.Sizes(2), FontStyle.Regular)
+        Dim pointFont As New Font(FrmFont.Fonts(2), FrmFont.Sizes(2), FontStyle.Regular)
         Dim c As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
 
 IncrementedSection:
@@ -525,7 +525,7 @@ Section1Lines:
                 g.DrawLine(HeaderPen, x1, y11, w2 + x1, y11)
             Next
             Dim LProg2() As Integer = {0, 2, 7}
-            Dim XPos2() As Integer = {2, 5, 3}
+            Dim Wid2() As Integer = {2, 5, 3}
             Dim DStr() As String = {"Learning Plan" + vbNewLine + "(.01)",
                                      "Writing Tasks" + vbNewLine + "(.05)",
                                      "Speaking Tasks" + vbNewLine + "(.07)"}
@@ -534,7 +534,7 @@ Section1Lines:
             For n = 0 To 2
                 ' The learning plan header starts at x and is two units wide, so it also covers
                 ' the label column. Writing covers grid columns 2 to 6 and speaking covers 7 to 9.
-                Dim rect As New Rectangle(x + (LProg2(n) * Unit), y, Unit * XPos2(n), UnitH)
+                Dim rect As New Rectangle(x + (LProg2(n) * Unit), y, Unit * Wid2(n), UnitH)
                 Select Case n
                     Case 0
                         CellBrush = lighter
@@ -564,8 +564,8 @@ LStr:
             Next
 
             newx = Unit + x
-            Dim xstr As Integer = 0
-            Dim ystr As Integer = 20
+            Dim ystr As Integer = 0
+            Dim xstr As Integer = 20
             Dim SStr() As String = {"Learning" + vbNewLine + "Plan",
                                     "Range",
                                     "Audience and" + vbNewLine + "Purpose",
@@ -584,7 +584,7 @@ STR:
                 ' A positive angle turns clockwise because the y axis points down, so labels slant
                 ' down to the right.
                 g.RotateTransform(45)
-                g.DrawString($"{SStr(n)}", MedFont, plain, New PointF((-Unit / 2) + ystr, (-UnitH / 2) + (xstr)))
+                g.DrawString($"{SStr(n)}", MedFont, plain, New PointF((-Unit / 2) + xstr, (-UnitH / 2) + (ystr)))
                 ' Resets the transform so the translate and rotate of one label do not add onto
                 ' the next.
                 g.ResetTransform()
@@ -606,11 +606,11 @@ STR:
             g.FillRectangle(UIColour, YBox)
             g.DrawRectangle(RectPen, YBox)
 
-            g.DrawString("Assessor score", pointPen, plain, RecScore)
+            g.DrawString("Assessor score", pointFont, plain, RecScore)
             g.DrawLine(HeaderPen, SumToInd(cent, 2), YPoint - 10, SumToInd(cent, 3) - 10, YPoint - 10)
-            g.DrawString("Benchmark", pointPen, plain, RecBench)
+            g.DrawString("Benchmark", pointFont, plain, RecBench)
             g.DrawLine(FramePen, SumToInd(cent, 4), YPoint - 10, SumToInd(cent, 5), YPoint - 10)
-            g.DrawString("Overall ranking", pointPen, plain, RecRank)
+            g.DrawString("Overall ranking", pointFont, plain, RecRank)
 
 Dataset:
 
@@ -639,13 +639,13 @@ Dataset:
     ''' to 8 are speaking. The result holds the learning score and the lowest score of each group.
     ''' </summary>
     Public Shared Function FindFinalScores(AllScores() As Short) As Short()
-        Dim LP As Short() = AllScores.Skip(1).Take(5).ToArray
+        Dim WT As Short() = AllScores.Skip(1).Take(5).ToArray
         ' Take(8) returns only the items left after Skip(6), which is three for a nine-item array.
-        Dim WT As Short() = AllScores.Skip(6).Take(8).ToArray
+        Dim ST As Short() = AllScores.Skip(6).Take(8).ToArray
 
         ' An indicator with no matching history scores 0, and that 0 is the minimum over any
         ' positive scores. A negative Pre-1 score is still lower.
-        FindFinalScores = {AllScores(0), LP.Min, WT.Min}
+        FindFinalScores = {AllScores(0), WT.Min, ST.Min}
         '(.01)  (.05) (.07)
     End Function
 
