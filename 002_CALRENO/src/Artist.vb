@@ -731,7 +731,7 @@ IncrementedSection:
             Next
 
 TextBoxes:
-            Dim TitlePen As Font = MedFont
+            Dim TitleFont As Font = MedFont
             Dim TLeft As Double = RectW
             Dim THeight As Double = 0
 
@@ -740,17 +740,17 @@ SkillLabels:
             Dim SkillArr() As String = {"Learning", "Reading", "Writing", "Oral" + vbNewLine + "Comm.", "Numeracy", "Digital" + vbNewLine + "Literacy"}
             For n = 1 To CountX
                 Dim SkillRec As New RectangleF(TLeft, THeight, RectW, RectH)
-                g.DrawString(SkillArr(n - 1), TitlePen, plain, SkillRec, sf)
+                g.DrawString(SkillArr(n - 1), TitleFont, plain, SkillRec, sf)
                 TLeft += RectW
             Next
 
 Levels:
             TLeft = 0
             THeight = RectH
-            Dim XArr() As String = {"Lvl 4", "Lvl 3", "Lvl 2", "Lvl 1", "Pre-1b", "Pre1-a"}
+            Dim LevelArr() As String = {"Lvl 4", "Lvl 3", "Lvl 2", "Lvl 1", "Pre-1b", "Pre1-a"}
             For n = 1 To CountY
                 Dim LRect As New RectangleF(TLeft, THeight, RectW, RectH)
-                g.DrawString(XArr(n - 1), TitlePen, plain, LRect, sf)
+                g.DrawString(LevelArr(n - 1), TitleFont, plain, LRect, sf)
                 THeight += RectH
             Next
 
@@ -826,22 +826,22 @@ LineData:
         Dim Font As New Font("arial", 10, FontStyle.Regular)
         Dim BlockBrush As New SolidBrush(Color.LightGreen)
         Using g As Graphics = Graphics.FromImage(key)
-            Dim x1 As Single = PageH / 4
-            Dim y1 As Single = PageW / 6
+            Dim BoxH As Single = PageH / 4
+            Dim BoxW As Single = PageW / 6
             Dim x As Single = 0
             Dim y As Single = PageH / 4
             g.Clear(Color.White)
             ' The box is PageW / 6 wide and PageH / 4 tall, starting a quarter of the way down.
             ' The text starts 10 to its right and 10 above the box top.
-            g.FillRectangle(BlockBrush, x, y, y1, x1)
-            g.DrawRectangle(pl, x, y, y1, x1)
+            g.FillRectangle(BlockBrush, x, y, BoxW, BoxH)
+            g.DrawRectangle(pl, x, y, BoxW, BoxH)
 
-            Dim x2 As Single = x + y1 + 10
+            Dim x2 As Single = x + BoxW + 10
             Dim y2 As Single = y - 10
             Dim w2 As Single = PageW - x2
             Dim h2 As Single = PageH
-            Dim TextSize As New RectangleF(x2, y2, w2, h2)
-            g.DrawString(txt, Font, plain, TextSize)
+            Dim TextRec As New RectangleF(x2, y2, w2, h2)
+            g.DrawString(txt, Font, plain, TextRec)
         End Using
         DrawKey = key
     End Function
@@ -871,7 +871,7 @@ LineData:
             Dim xline2 = left * 2
             Dim yline As Single = PageH / 2
 
-            Dim TextSize As New RectangleF(left * 2 + 10, BoxY, BoxW, LineY)
+            Dim TitTextRec As New RectangleF(left * 2 + 10, BoxY, BoxW, LineY)
 
             g.Clear(Color.White)
 
@@ -879,7 +879,7 @@ LineData:
 
             g.DrawLine(ArrowPen, xline1, yline, xline2, yline)
 
-            g.DrawString(TitText, Font, plain, TextSize)
+            g.DrawString(TitText, Font, plain, TitTextRec)
 
             'rectanlges only
             Dim block1 As Single = left * 4
