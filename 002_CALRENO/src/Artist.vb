@@ -650,7 +650,7 @@ Dataset:
     End Function
 
     Public Shared Function GatherA1scores() As Short()
-        Dim SkillScores As Short() = {LLN4U.SetHighestLearning,
+        Return {LLN4U.SetHighestLearning,
             SearchForScore(5, 1),
             SearchForScore(5, 2),
             SearchForScore(5, 3),
@@ -659,7 +659,6 @@ Dataset:
             SearchForScore(7, 1),
             SearchForScore(7, 2),
             SearchForScore(7, 3)}
-        GatherA1scores = SkillScores
     End Function
 
     ''' <summary>
