@@ -169,11 +169,11 @@ Public Class ExportToDocx
                     ' both by the same index.
                     Report.MakeUniqueActivities(2)
                     For ctr As Integer = 0 To Report.UniqueActivitiesImg.Count - 1
-                        Dim ThingType As String = $"Activity {ctr + 1}"
+                        Dim ActivityHeading As String = $"Activity {ctr + 1}"
                         ' Notes are flattened to one line. Replace runs once, so four spaces
                         ' become two rather than one.
                         Dim notes As String = Report.UniqueActivitiesLbl(ctr).Replace(vbCr, "").Replace(vbLf, "").Replace("  ", " ")
-                        document = MakeActivityTable(Report.OverlayImage(CType(Report.UniqueActivitiesImg(ctr), Bitmap), CShort(ctr)), document, ThingType, notes)
+                        document = MakeActivityTable(Report.OverlayImage(CType(Report.UniqueActivitiesImg(ctr), Bitmap), CShort(ctr)), document, ActivityHeading, notes)
                         prg.Value += 1
                     Next
                 End If
@@ -628,8 +628,8 @@ Developed by Example Software House"
     Public Shared Function MakeTableHor(ByVal tbl As Table) As Table
         ' Labels in column 1 are right aligned and values in column 2 are left aligned, so they
         ' meet at the column edge.
-        Dim likertwhat As WdParagraphAlignment = WdParagraphAlignment.wdAlignParagraphLeft
-        Dim likerthow As WdParagraphAlignment = WdParagraphAlignment.wdAlignParagraphRight
+        Dim ValueAlign As WdParagraphAlignment = WdParagraphAlignment.wdAlignParagraphLeft
+        Dim LabelAlign As WdParagraphAlignment = WdParagraphAlignment.wdAlignParagraphRight
         With tbl
             .Borders.Enable = 0
             .Range.Font.Name = FrmFont.Fonts(2)
@@ -645,27 +645,27 @@ Developed by Example Software House"
             'Column 1: label, Column 2: value
             .Cell(1, 1).Range.Text = "Candidate name:"
             .Cell(1, 1).Range.Font.Bold = 0
-            .Cell(1, 1).Range.ParagraphFormat.Alignment = likerthow
+            .Cell(1, 1).Range.ParagraphFormat.Alignment = LabelAlign
 
             .Cell(1, 2).Range.Text = CandidateName
             .Cell(1, 2).Range.Font.Bold = 1
-            .Cell(1, 2).Range.ParagraphFormat.Alignment = likertwhat
+            .Cell(1, 2).Range.ParagraphFormat.Alignment = ValueAlign
 
             .Cell(2, 1).Range.Text = "Assessor name:"
             .Cell(2, 1).Range.Font.Bold = 0
-            .Cell(2, 1).Range.ParagraphFormat.Alignment = likerthow
+            .Cell(2, 1).Range.ParagraphFormat.Alignment = LabelAlign
 
             .Cell(2, 2).Range.Text = GuideName
             .Cell(2, 2).Range.Font.Bold = 1
-            .Cell(2, 2).Range.ParagraphFormat.Alignment = likertwhat
+            .Cell(2, 2).Range.ParagraphFormat.Alignment = ValueAlign
 
             .Cell(3, 1).Range.Text = "Assessment date:"
             .Cell(3, 1).Range.Font.Bold = 0
-            .Cell(3, 1).Range.ParagraphFormat.Alignment = likerthow
+            .Cell(3, 1).Range.ParagraphFormat.Alignment = LabelAlign
 
             .Cell(3, 2).Range.Text = DateStr
             .Cell(3, 2).Range.Font.Bold = 1
-            .Cell(3, 2).Range.ParagraphFormat.Alignment = likertwhat
+            .Cell(3, 2).Range.ParagraphFormat.Alignment = ValueAlign
         End With
 
         Return tbl
@@ -673,8 +673,8 @@ Developed by Example Software House"
 
     Public Shared Function MakeTableVert(ByVal tbl As Table,
                                          ByVal pageWidth As Single) As Table
-        Dim likerttopwhat As WdCellVerticalAlignment = WdCellVerticalAlignment.wdCellAlignVerticalTop
-        Dim likertbottomhow As WdCellVerticalAlignment = WdCellVerticalAlignment.wdCellAlignVerticalBottom
+        Dim ValueAlign As WdCellVerticalAlignment = WdCellVerticalAlignment.wdCellAlignVerticalTop
+        Dim LabelAlign As WdCellVerticalAlignment = WdCellVerticalAlignment.wdCellAlignVerticalBottom
         Dim lastCellValue As String = Nothing
         Dim firstRange As Range = Nothing
 
@@ -743,37 +743,37 @@ Developed by Example Software House"
                 .Range.Font.Bold = 0
                 ' Labels sit at the bottom of their cells and values at the top, so each label
                 ' lies right above its value.
-                .VerticalAlignment = likertbottomhow
+                .VerticalAlignment = LabelAlign
             End With
 
             With .Cell(2, 1)
                 .Range.Text = CandidateName
                 .Range.Font.Bold = 1
-                .VerticalAlignment = likerttopwhat
+                .VerticalAlignment = ValueAlign
             End With
 
             With .Cell(3, 1)
                 .Range.Text = "Assessor name:"
                 .Range.Font.Bold = 0
-                .VerticalAlignment = likertbottomhow
+                .VerticalAlignment = LabelAlign
             End With
 
             With .Cell(4, 1)
                 .Range.Text = GuideName
                 .Range.Font.Bold = 1
-                .VerticalAlignment = likerttopwhat
+                .VerticalAlignment = ValueAlign
             End With
 
             With .Cell(5, 1)
                 .Range.Text = "Assessment date:"
                 .Range.Font.Bold = 0
-                .VerticalAlignment = likertbottomhow
+                .VerticalAlignment = LabelAlign
             End With
 
             With .Cell(6, 1)
                 .Range.Text = DateStr
                 .Range.Font.Bold = 1
-                .VerticalAlignment = likerttopwhat
+                .VerticalAlignment = ValueAlign
             End With
         End With
 
