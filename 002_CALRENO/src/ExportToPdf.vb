@@ -490,8 +490,7 @@ Public Class ExportToPdf
     ''' Changes the image passed in and returns that same object.
     ''' </summary>
     Public Shared Function MakeImageBorder(img As Image) As Image
-        Dim Border As Border = New SolidBorder(ColorConstants.GRAY, 2)
-        img.SetBorder(Border)
+        img.SetBorder(New SolidBorder(ColorConstants.GRAY, 2))
         Return img
     End Function
     Public Shared Function MakeBoxParagraph(heading As String, content As String) As Div
@@ -500,8 +499,7 @@ Public Class ExportToPdf
         Dim contentParagraph As Paragraph = ExportToPdf.WriteParagraph(2, FrmFont.Sizes(2), False, False, content)
         containerDiv.Add(headingParagraph)
         containerDiv.Add(contentParagraph)
-        Dim Border As Border = New SolidBorder(ColorConstants.GRAY, 2)
-        containerDiv.SetBorder(Border)
+        containerDiv.SetBorder(New SolidBorder(ColorConstants.GRAY, 2))
         containerDiv.SetPadding(15)
         Return containerDiv
     End Function
@@ -585,8 +583,7 @@ Public Class ExportToPdf
         'convert to image
         Using ImageStream As New MemoryStream()
             NewBitMap.Save(ImageStream, Imaging.ImageFormat.Png)
-            Dim Img As ImageData = ImageDataFactory.Create(ImageStream.ToArray)
-            Output = New Image(Img)
+            Output = New Image(ImageDataFactory.Create(ImageStream.ToArray))
         End Using
         NewBitMap.Dispose()
         Return Output
@@ -614,8 +611,7 @@ Public Class ExportToPdf
         Return para
     End Function
     Public Shared Function MakeFont(i As Byte) As PdfFont
-        Dim FontProg As FontProgram = FontProgramFactory.CreateFont(MatchFont(FrmFont.Fonts(i)))
-        Return PdfFontFactory.CreateFont(FontProg)
+        Return PdfFontFactory.CreateFont(FontProgramFactory.CreateFont(MatchFont(FrmFont.Fonts(i))))
     End Function
     ''' <summary>
     ''' The name must match exactly, "Comic Sans" included. Any unknown name falls back to Arial.
