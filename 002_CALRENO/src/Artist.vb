@@ -775,7 +775,7 @@ LineData:
 
                 Dim x As Double = My.Forms.Report.IndicatorToSkillInd(item(3)) * RectW + CenterX
                 Dim y As Double = THeight + RectH - (Report.LevelToY(item(2)) * RectH) - (RectH / 2)
-                Dim sco As Object = item(1)
+                Dim Passed As Object = item(1)
 
                 'get first points
                 If FirstPoint = False Then
@@ -787,7 +787,7 @@ LineData:
                 Dim Rec As New Rectangle(x - CenterX, y - (RectH / 2), RectW, RectH)
                 ' item(1) is read as a Boolean. True is filled green and False pink, matching
                 ' "Correct" and "Incorrect" in DrawActivityKey.
-                If sco Then
+                If Passed Then
                     g.FillRectangle(Brushes.LightGreen, Rec)
                 Else
                     g.FillRectangle(Brushes.LightPink, Rec)
