@@ -393,7 +393,7 @@ Benchmark:
 
         'layout vars
         Dim MainH As Single = PageW * 0.5625
-        Dim pointPen As New Font(FrmFont.Fonts(2), FrmFont.Sizes(2), FontStyle.Regular)
+        Dim pointFont As New Font(FrmFont.Fonts(2), FrmFont.Sizes(2), FontStyle.Regular)
         Dim c As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
 
 IncrementedSection:
@@ -426,7 +426,7 @@ IncrementedSection:
             Dim lighter As New SolidBrush(Color.FromArgb(255, 248, 229))
             Dim BlueFade As New SolidBrush(Color.FromArgb(242, 247, 252))
             Dim pinkFade As New SolidBrush(Color.FromArgb(247, 227, 253))
-            Dim sunk As SolidBrush
+            Dim CellBrush As SolidBrush
             Dim LGDiag As New Pen(New SolidBrush(Color.LightGray))
             For i = 1 To numlevels
                 For n = 1 To numSquares
@@ -434,15 +434,15 @@ IncrementedSection:
                     ' speaking. The fills match the header boxes drawn below.
                     Select Case n
                         Case 1
-                            sunk = lighter
+                            CellBrush = lighter
                         Case > 6
-                            sunk = pinkFade
+                            CellBrush = pinkFade
                         Case Else
-                            sunk = BlueFade
+                            CellBrush = BlueFade
                     End Select
                     'blocks
                     Dim block As New Rectangle(newx, newy, Unit, UnitH)
-                    g.FillRectangle(sunk, block)
+                    g.FillRectangle(CellBrush, block)
                     g.DrawRectangle(LGDiag, block)
 
                     newx += Unit
@@ -453,10 +453,10 @@ IncrementedSection:
             'draw spikes
             ' Variable to track x position for data representation
 
-            Dim sunks As Short() = GatherA1scores()
+            Dim A1Scores As Short() = GatherA1scores()
 
             For n = 0 To numSquares - 1
-                Dim SkScore As Short = sunks(n)
+                Dim SkScore As Short = A1Scores(n)
                 ' Shifts the score to a row count up from the grid floor: -2 becomes 1, -1 becomes
                 ' 2, 1 becomes 3, and 4 becomes 6, which is the top row. A score of 0 stays 0 and
                 ' gives a zero-height bar.
@@ -495,7 +495,7 @@ IncrementedSection:
 Section1Lines:
             Dim LProg() As Integer = {1, 5, 7}
             Dim XPos() As Integer = {0, 1, 6}
-            Dim FinalScores() As Short = FindFinalScores(sunks)
+            Dim FinalScores() As Short = FindFinalScores(A1Scores)
             ' Reads FrmBenchmarks.BenchmarkSummary as it stands, since this method does not call
             ' ImportBenchmarkSummary. Indices 0, 2 and 3 are Learning, Writing and Oral in the
             ' order DrawSpikyProfile uses.
@@ -525,7 +525,7 @@ Section1Lines:
                 g.DrawLine(HeaderPen, x1, y11, w2 + x1, y11)
             Next
             Dim LProg2() As Integer = {0, 2, 7}
-            Dim XPos2() As Integer = {2, 5, 3}
+            Dim Wid2() As Integer = {2, 5, 3}
             Dim DStr() As String = {"Learning Plan" + vbNewLine + "(.01)",
                                      "Writing Tasks" + vbNewLine + "(.05)",
                                      "Speaking Tasks" + vbNewLine + "(.07)"}
@@ -534,18 +534,18 @@ Section1Lines:
             For n = 0 To 2
                 ' The learning plan header starts at x and is two units wide, so it also covers
                 ' the label column. Writing covers grid columns 2 to 6 and speaking covers 7 to 9.
-                Dim rect As New Rectangle(x + (LProg2(n) * Unit), y, Unit * XPos2(n), UnitH)
+                Dim rect As New Rectangle(x + (LProg2(n) * Unit), y, Unit * Wid2(n), UnitH)
                 Select Case n
                     Case 0
-                        sunk = lighter
+                        CellBrush = lighter
                     Case 1
-                        sunk = BlueFade
+                        CellBrush = BlueFade
                     Case 2
-                        sunk = pinkFade
+                        CellBrush = pinkFade
                 End Select
 
                 Dim txtBox As New RectangleF(rect.X, rect.Y, rect.Width, rect.Height)
-                g.FillRectangle(sunk, rect)
+                g.FillRectangle(CellBrush, rect)
                 g.DrawString(DStr(n), MedFont, plain, txtBox, c)
                 g.DrawRectangle(RectPen, rect)
             Next
@@ -564,8 +564,8 @@ LStr:
             Next
 
             newx = Unit + x
-            Dim xstr As Integer = 0
-            Dim ystr As Integer = 20
+            Dim ystr As Integer = 0
+            Dim xstr As Integer = 20
             Dim SStr() As String = {"Learning" + vbNewLine + "Plan",
                                     "Range",
                                     "Audience and" + vbNewLine + "Purpose",
@@ -584,7 +584,7 @@ STR:
                 ' A positive angle turns clockwise because the y axis points down, so labels slant
                 ' down to the right.
                 g.RotateTransform(45)
-                g.DrawString($"{SStr(n)}", MedFont, plain, New PointF((-Unit / 2) + ystr, (-UnitH / 2) + (xstr)))
+                g.DrawString($"{SStr(n)}", MedFont, plain, New PointF((-Unit / 2) + xstr, (-UnitH / 2) + (ystr)))
                 ' Resets the transform so the translate and rotate of one label do not add onto
                 ' the next.
                 g.ResetTransform()
@@ -606,11 +606,11 @@ STR:
             g.FillRectangle(UIColour, YBox)
             g.DrawRectangle(RectPen, YBox)
 
-            g.DrawString("Assessor score", pointPen, plain, RecScore)
+            g.DrawString("Assessor score", pointFont, plain, RecScore)
             g.DrawLine(HeaderPen, SumToInd(cent, 2), YPoint - 10, SumToInd(cent, 3) - 10, YPoint - 10)
-            g.DrawString("Benchmark", pointPen, plain, RecBench)
+            g.DrawString("Benchmark", pointFont, plain, RecBench)
             g.DrawLine(FramePen, SumToInd(cent, 4), YPoint - 10, SumToInd(cent, 5), YPoint - 10)
-            g.DrawString("Overall ranking", pointPen, plain, RecRank)
+            g.DrawString("Overall ranking", pointFont, plain, RecRank)
 
 Dataset:
 
@@ -639,18 +639,18 @@ Dataset:
     ''' to 8 are speaking. The result holds the learning score and the lowest score of each group.
     ''' </summary>
     Public Shared Function FindFinalScores(AllScores() As Short) As Short()
-        Dim LP As Short() = AllScores.Skip(1).Take(5).ToArray
+        Dim WT As Short() = AllScores.Skip(1).Take(5).ToArray
         ' Take(8) returns only the items left after Skip(6), which is three for a nine-item array.
-        Dim WT As Short() = AllScores.Skip(6).Take(8).ToArray
+        Dim ST As Short() = AllScores.Skip(6).Take(8).ToArray
 
         ' An indicator with no matching history scores 0, and that 0 is the minimum over any
         ' positive scores. A negative Pre-1 score is still lower.
-        FindFinalScores = {AllScores(0), LP.Min, WT.Min}
+        FindFinalScores = {AllScores(0), WT.Min, ST.Min}
         '(.01)  (.05) (.07)
     End Function
 
     Public Shared Function GatherA1scores() As Short()
-        Dim SkillScores As Short() = {LLN4U.SetHighestLearning,
+        Return {LLN4U.SetHighestLearning,
             SearchForScore(5, 1),
             SearchForScore(5, 2),
             SearchForScore(5, 3),
@@ -659,7 +659,6 @@ Dataset:
             SearchForScore(7, 1),
             SearchForScore(7, 2),
             SearchForScore(7, 3)}
-        GatherA1scores = SkillScores
     End Function
 
     ''' <summary>
@@ -731,7 +730,7 @@ IncrementedSection:
             Next
 
 TextBoxes:
-            Dim TitlePen As Font = MedFont
+            Dim TitleFont As Font = MedFont
             Dim TLeft As Double = RectW
             Dim THeight As Double = 0
 
@@ -740,17 +739,17 @@ SkillLabels:
             Dim SkillArr() As String = {"Learning", "Reading", "Writing", "Oral" + vbNewLine + "Comm.", "Numeracy", "Digital" + vbNewLine + "Literacy"}
             For n = 1 To CountX
                 Dim SkillRec As New RectangleF(TLeft, THeight, RectW, RectH)
-                g.DrawString(SkillArr(n - 1), TitlePen, plain, SkillRec, sf)
+                g.DrawString(SkillArr(n - 1), TitleFont, plain, SkillRec, sf)
                 TLeft += RectW
             Next
 
 Levels:
             TLeft = 0
             THeight = RectH
-            Dim XArr() As String = {"Lvl 4", "Lvl 3", "Lvl 2", "Lvl 1", "Pre-1b", "Pre1-a"}
+            Dim LevelArr() As String = {"Lvl 4", "Lvl 3", "Lvl 2", "Lvl 1", "Pre-1b", "Pre1-a"}
             For n = 1 To CountY
                 Dim LRect As New RectangleF(TLeft, THeight, RectW, RectH)
-                g.DrawString(XArr(n - 1), TitlePen, plain, LRect, sf)
+                g.DrawString(LevelArr(n - 1), TitleFont, plain, LRect, sf)
                 THeight += RectH
             Next
 
@@ -776,7 +775,7 @@ LineData:
 
                 Dim x As Double = My.Forms.Report.IndicatorToSkillInd(item(3)) * RectW + CenterX
                 Dim y As Double = THeight + RectH - (Report.LevelToY(item(2)) * RectH) - (RectH / 2)
-                Dim sco As Object = item(1)
+                Dim Passed As Object = item(1)
 
                 'get first points
                 If FirstPoint = False Then
@@ -788,7 +787,7 @@ LineData:
                 Dim Rec As New Rectangle(x - CenterX, y - (RectH / 2), RectW, RectH)
                 ' item(1) is read as a Boolean. True is filled green and False pink, matching
                 ' "Correct" and "Incorrect" in DrawActivityKey.
-                If sco Then
+                If Passed Then
                     g.FillRectangle(Brushes.LightGreen, Rec)
                 Else
                     g.FillRectangle(Brushes.LightPink, Rec)
@@ -826,22 +825,22 @@ LineData:
         Dim Font As New Font("arial", 10, FontStyle.Regular)
         Dim BlockBrush As New SolidBrush(Color.LightGreen)
         Using g As Graphics = Graphics.FromImage(key)
-            Dim x1 As Single = PageH / 4
-            Dim y1 As Single = PageW / 6
+            Dim BoxH As Single = PageH / 4
+            Dim BoxW As Single = PageW / 6
             Dim x As Single = 0
             Dim y As Single = PageH / 4
             g.Clear(Color.White)
             ' The box is PageW / 6 wide and PageH / 4 tall, starting a quarter of the way down.
             ' The text starts 10 to its right and 10 above the box top.
-            g.FillRectangle(BlockBrush, x, y, y1, x1)
-            g.DrawRectangle(pl, x, y, y1, x1)
+            g.FillRectangle(BlockBrush, x, y, BoxW, BoxH)
+            g.DrawRectangle(pl, x, y, BoxW, BoxH)
 
-            Dim x2 As Single = x + y1 + 10
+            Dim x2 As Single = x + BoxW + 10
             Dim y2 As Single = y - 10
             Dim w2 As Single = PageW - x2
             Dim h2 As Single = PageH
-            Dim TextSize As New RectangleF(x2, y2, w2, h2)
-            g.DrawString(txt, Font, plain, TextSize)
+            Dim TextRec As New RectangleF(x2, y2, w2, h2)
+            g.DrawString(txt, Font, plain, TextRec)
         End Using
         DrawKey = key
     End Function
@@ -871,7 +870,7 @@ LineData:
             Dim xline2 = left * 2
             Dim yline As Single = PageH / 2
 
-            Dim TextSize As New RectangleF(left * 2 + 10, BoxY, BoxW, LineY)
+            Dim TitTextRec As New RectangleF(left * 2 + 10, BoxY, BoxW, LineY)
 
             g.Clear(Color.White)
 
@@ -879,7 +878,7 @@ LineData:
 
             g.DrawLine(ArrowPen, xline1, yline, xline2, yline)
 
-            g.DrawString(TitText, Font, plain, TextSize)
+            g.DrawString(TitText, Font, plain, TitTextRec)
 
             'rectanlges only
             Dim block1 As Single = left * 4
