@@ -272,7 +272,7 @@ Public Class Report
                     Next
 
                     'SHOW SCORE BLOCKS
-                    Dim TotalSkillScore() As Int16 = SimpifyResults()
+                    Dim TotalSkillScore() As Int16 = SimplifyResults()
                     ' Reloads the summary before reading it, so a change made in the benchmarks
                     ' dialog appears on the next refresh.
                     FrmBenchmarks.ImportBenchmarkSummary()
@@ -2385,7 +2385,7 @@ PageFooter:
         Dim BroadDescription As String = $"The evaluation covered learning, reading, writing, oral communication, and numeracy skills and mapped them to the Australian Core Skills Framework. Additionally, {CandidateName}'s abilities were compared to the Australian Digital Literacy Skills Framework."
         Dim NarrowDescription As String = ""
         If Settings.ChkRepBench.Checked And FrmBenchmarks.CourseName <> "" Then
-            NarrowDescription = $"{vbNewLine}{vbNewLine}The report aims to determine {CandidateName}'s proficiency level in the skills needed to participate in the course '{FrmBenchmarks.CourseName}'. {WriteDiscrepency()}"
+            NarrowDescription = $"{vbNewLine}{vbNewLine}The report aims to determine {CandidateName}'s proficiency level in the skills needed to participate in the course '{FrmBenchmarks.CourseName}'. {WriteDiscrepancy()}"
 
         End If
 
@@ -2436,7 +2436,7 @@ PageFooter:
                 Dim Part1 As Short = ResultScores(1)
                 Dim Part2 As Short = ResultScores(2)
                 D &= $"{vbNewLine}{vbNewLine}Learning is assessed across two indicators (see below), "
-                D += DescribeSkillRestults(skill.ToLower, Part1, Part2, Bench)
+                D += DescribeSkillResults(skill.ToLower, Part1, Part2, Bench)
                 Return D
 
             Case "Reading"
@@ -2450,7 +2450,7 @@ PageFooter:
                 Dim Part1 As Short = ResultScores(3)
                 Dim Part2 As Short = ResultScores(4)
                 D &= $"{vbNewLine}{vbNewLine}Reading is assessed across two indicators (see below), "
-                D += DescribeSkillRestults(skill.ToLower, Part1, Part2, Bench)
+                D += DescribeSkillResults(skill.ToLower, Part1, Part2, Bench)
                 Return D
             Case "Writing"
                 Dim Bench As Int16 = FrmBenchmarks.BenchmarkSummary(2)
@@ -2463,7 +2463,7 @@ PageFooter:
                 Dim Part1 As Short = ResultScores(5)
                 Dim Part2 As Short = ResultScores(6)
                 D &= $"{vbNewLine}{vbNewLine}Writing is assessed across two indicators (see below), "
-                D += DescribeSkillRestults(skill.ToLower, Part1, Part2, Bench)
+                D += DescribeSkillResults(skill.ToLower, Part1, Part2, Bench)
                 Return D
             Case "Oral Communication"
                 Dim Bench As Int16 = FrmBenchmarks.BenchmarkSummary(3)
@@ -2476,7 +2476,7 @@ PageFooter:
                 Dim Part1 As Short = ResultScores(7)
                 Dim Part2 As Short = ResultScores(8)
                 D &= $"{vbNewLine}{vbNewLine}Oral communication is assessed across two indicators (speaking and listening), "
-                D += DescribeSkillRestults(skill.ToLower, Part1, Part2, Bench)
+                D += DescribeSkillResults(skill.ToLower, Part1, Part2, Bench)
                 Return D
             Case "Numeracy"
                 Dim Bench As Int16 = FrmBenchmarks.BenchmarkSummary(4)
@@ -2490,7 +2490,7 @@ PageFooter:
                 Dim Part2 As Short = ResultScores(10)
                 Dim Part3 As Short = ResultScores(11)
                 D &= $"{vbNewLine}{vbNewLine}Numeracy is assessed across three indicators (see below), "
-                D += DescribeNumeracyRestults(Part1, Part2, Part3, Bench)
+                D += DescribeNumeracyResults(Part1, Part2, Part3, Bench)
                 Return D
             Case "Digital Literacy"
                 Dim Bench As Int16 = FrmBenchmarks.BenchmarkSummary(5)
@@ -2503,7 +2503,7 @@ PageFooter:
                 Dim Part1 As Short = ResultScores(12)
                 Dim Part2 As Short = ResultScores(13)
                 D &= $"{vbNewLine}{vbNewLine}Digital literacy is assessed across two indicators (see below), "
-                D += DescribeSkillRestults(skill.ToLower, Part1, Part2, Bench)
+                D += DescribeSkillResults(skill.ToLower, Part1, Part2, Bench)
                 Return D
             Case Else
                 Return ""
@@ -2515,7 +2515,7 @@ PageFooter:
     ''' score" and "not assessed" count as the same result when deciding whether both indicators
     ''' agree.
     ''' </summary>
-    Public Shared Function DescribeSkillRestults(skillname As String, s1 As String, s2 As String, bm As Int16)
+    Public Shared Function DescribeSkillResults(skillname As String, s1 As String, s2 As String, bm As Int16)
         Dim Txt As String = LvlToTxt(s1)
         Dim Txt2 As String = LvlToTxt(s2)
         Dim Result As String
@@ -2580,7 +2580,7 @@ PageFooter:
         Return Result
     End Function
 
-    Public Shared Function DescribeNumeracyRestults(s1 As String, s2 As String, s3 As String, bm As Int16)
+    Public Shared Function DescribeNumeracyResults(s1 As String, s2 As String, s3 As String, bm As Int16)
         Dim Txt As String = LvlToTxt(s1)
         Dim Txt2 As String = LvlToTxt(s2)
         Dim Txt3 As String = LvlToTxt(s3)
@@ -2674,8 +2674,8 @@ PageFooter:
     ''' Only indexes 0 to 4 are compared, so digital literacy is left out of this summary. Skills
     ''' with a zero benchmark are ignored, and with no benchmarks at all the result is empty.
     ''' </summary>
-    Public Shared Function WriteDiscrepency() As String
-        Dim sArr As Int16() = SimpifyResults()
+    Public Shared Function WriteDiscrepancy() As String
+        Dim sArr As Int16() = SimplifyResults()
         Dim Scor As String() = {"Learning", "Reading", "Writing", "Oral Communication", "Numeracy", "Digital Literacy"}
 
         Dim AboveBenchmark As New List(Of String)
@@ -2732,7 +2732,7 @@ PageFooter:
     ''' Expects at least six "|"-separated integers in skill order; fewer fields or a non-number
     ''' throws.
     ''' </summary>
-    Public Shared Function SimpifyResults() As Int16()
+    Public Shared Function SimplifyResults() As Int16()
         Dim i As String() = LLN4U.SimplifyResults(ResultScores).Split("|")
 
         Dim sArr(5) As Int16
