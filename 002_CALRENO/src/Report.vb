@@ -388,7 +388,7 @@ Public Class Report
             Dim IndNo As Integer = 0
             Dim SkillTitle As String = ""
             Dim IndPt() As Int16 = {}
-            Dim CActivty As Int16 = 0
+            Dim CActivity As Int16 = 0
 
             ' Text left over from the previous page prints before any step runs. If it still does
             ' not fit, only the characters that fit are drawn and the page ends after its footer.
@@ -463,13 +463,13 @@ Public Class Report
                     ActivityNo = 9
                     ' Restores the position within the shared activity arrays, so a resumed page
                     ' continues at the same activity.
-                    CActivty = ProgressData(1)
+                    CActivity = ProgressData(1)
                 Case "History2Content"
                     ActivityNo = 10
-                    CActivty = ProgressData(1)
+                    CActivity = ProgressData(1)
                 Case "History2Result"
                     ActivityNo = 11
-                    CActivty = ProgressData(1)
+                    CActivity = ProgressData(1)
                 Case "Activity2Txt"
                     ActivityNo = 12
                 Case "Activity3HeadingBig"
@@ -478,10 +478,10 @@ Public Class Report
                     ActivityNo = 14
                 Case "Activity3HeadingSmall"
                     ActivityNo = 15
-                    CActivty = ProgressData(1)
+                    CActivity = ProgressData(1)
                 Case "History3Content"
                     ActivityNo = 16
-                    CActivty = ProgressData(1)
+                    CActivity = ProgressData(1)
                 Case "WritingActivityHeading"
                     ActivityNo = 17
                 Case "WritingActivityContent"
@@ -835,10 +835,10 @@ Public Class Report
                             ActivityNo = 13
                         End If
                     Case 9 'heading (also gets amalgamated together in a loop, hence the 2 stage counter)
-                        ' CActivty starts at 0 on a fresh page and is restored from ProgressData
+                        ' CActivity starts at 0 on a fresh page and is restored from ProgressData
                         ' on a resumed page.
-                        If CActivty < UniqueActivitiesImg.Count Then
-                            ProgressData = {"Activity2HeadingSmall", CActivty}
+                        If CActivity < UniqueActivitiesImg.Count Then
+                            ProgressData = {"Activity2HeadingSmall", CActivity}
 
                             Dim HeadingH As Single = CFont.Size + HeadingMargin 'description name
                             Dim YPosh As Single = YPos + HeadingH
@@ -853,7 +853,7 @@ Public Class Report
 
 
                             Dim HeadingRec As New RectangleF(PageBottom, YPos, PrintContentWidth, HeadingH)
-                            e.Graphics.DrawString($"Activity {CActivty + 1}", CFont, FontBlk, HeadingRec)
+                            e.Graphics.DrawString($"Activity {CActivity + 1}", CFont, FontBlk, HeadingRec)
                             YPos = YPosh
                             ' The result text (step 11) comes before the image (step 10), and step
                             ' 10 moves on to the next activity.
@@ -863,7 +863,7 @@ Public Class Report
                         End If
                     Case 10
                         'Activity 2 image
-                        ProgressData = {"History2Content", CActivty}
+                        ProgressData = {"History2Content", CActivity}
                         ' Image height is half the content width, which is 325 for a 650 wide
                         ' area.
                         Dim ImShHt As Single = PrintContentWidth / 2
@@ -873,7 +873,7 @@ Public Class Report
                             pageNo += 1
                             Exit Do
                         End If
-                        Dim ActivityImg As Image = OverlayImage(UniqueActivitiesImg(CActivty), CActivty)
+                        Dim ActivityImg As Image = OverlayImage(UniqueActivitiesImg(CActivity), CActivity)
                         If Greyscale Then ActivityImg = BlackAndWhite(ActivityImg)
                         Dim ImShRec As Rectangle = New Rectangle(PageBottom, YPos, PrintContentWidth, ImShHt)
                         e.Graphics.DrawImage(ActivityImg, ImShRec)
@@ -881,14 +881,14 @@ Public Class Report
                         YPos += ImShHt + MarginHeight
                         ' Moving on only after the image means a break before the image redraws
                         ' just the image on the next page, not its heading.
-                        CActivty += 1
+                        CActivity += 1
                         ActivityNo = 9
                     Case 11
                         'visibility will have been edited already into a text string
-                        ProgressData = {"History2Result", CActivty}
+                        ProgressData = {"History2Result", CActivity}
                         ' Line breaks are removed and double spaces are collapsed in one pass, so
                         ' the label prints as one paragraph. A label of "*" prints nothing.
-                        Dim Txt As String = UniqueActivitiesLbl(CActivty).Replace(vbCr, "").Replace(vbLf, "").Replace("  ", " ")
+                        Dim Txt As String = UniqueActivitiesLbl(CActivity).Replace(vbCr, "").Replace(vbLf, "").Replace("  ", " ")
                         If Txt <> "*" Then
                             Dim CSz As SizeF = e.Graphics.MeasureString(Txt, QFont, CInt(PrintContentWidth))
                             Dim TxtHt As Single = CSz.Height
@@ -932,10 +932,10 @@ Public Class Report
 
                     Case 13
                         If Settings.ChkS3.Checked And Settings.ChkRepAssAss.Checked And FinishedSection3() Then
-                            ' CActivty restarts because the shared arrays are replaced with
+                            ' CActivity restarts because the shared arrays are replaced with
                             ' section 3 entries. Resumed pages in steps 15 and 16 rely on the
                             ' arrays still holding those entries.
-                            CActivty = 0
+                            CActivity = 0
                             MakeUniqueActivities(3)
                             ProgressData = {"Activity3HeadingBig"}
 
@@ -974,8 +974,8 @@ Public Class Report
                         YPos = YHT
                         ActivityNo = 15
                     Case 15
-                        If CActivty < UniqueActivitiesImg.Count Then
-                            ProgressData = {"Activity3HeadingSmall", CActivty}
+                        If CActivity < UniqueActivitiesImg.Count Then
+                            ProgressData = {"Activity3HeadingSmall", CActivity}
 
                             Dim HeadingH As Single = CFont.Size + HeadingMargin 'description name
                             Dim YPosh As Single = YPos + HeadingH
@@ -988,14 +988,14 @@ Public Class Report
 
 
                             Dim HeadingRec As New RectangleF(PageBottom, YPos, PrintContentWidth, HeadingH)
-                            e.Graphics.DrawString($"Response {CActivty + 1}", CFont, FontBlk, HeadingRec)
+                            e.Graphics.DrawString($"Response {CActivity + 1}", CFont, FontBlk, HeadingRec)
                             YPos = YPosh
                             ActivityNo = 16
                         Else
                             ActivityNo = 25
                         End If
                     Case 16
-                        ProgressData = {"History3Content", CActivty}
+                        ProgressData = {"History3Content", CActivity}
                         Dim ImShHt As Single = PrintContentWidth / 2
 
                         If ImShHt + YPos + MarginHeight > MaxPageYPos Then
@@ -1003,13 +1003,13 @@ Public Class Report
                             pageNo += 1
                             Exit Do
                         End If
-                        Dim ActivityImg As Image = UniqueActivitiesImg(CActivty)
+                        Dim ActivityImg As Image = UniqueActivitiesImg(CActivity)
                         Dim ImShRec As Rectangle = New Rectangle(PageBottom, YPos, PrintContentWidth, ImShHt)
                         If Greyscale Then ActivityImg = BlackAndWhite(ActivityImg)
                         e.Graphics.DrawImage(ActivityImg, ImShRec)
                         e.Graphics.DrawRectangle(PlotFill, ImShRec)
                         YPos += ImShHt + MarginHeight
-                        CActivty += 1
+                        CActivity += 1
                         ActivityNo = 15
                     Case 17
                         If Settings.ChkWtgTask.Checked Then
@@ -1169,7 +1169,7 @@ Public Class Report
 
                     Case 21
                         If Settings.ChkLrgPlan.Checked And HighestSpeaking > -1 Then
-                            CActivty = 0
+                            CActivity = 0
                             ProgressData = {"SpeakingActivityHeading"}
                             Dim HeadingH As Single = SFont.Size + HeadingMargin 'description name
                             Dim YPosh As Single = YPos + HeadingH
