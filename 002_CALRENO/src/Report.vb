@@ -1097,8 +1097,7 @@ Public Class Report
                             Dim YPosh As Single = YPos + HeadingH
                             Dim HeadingFont = New Font(CFont.FontFamily, CFont.Size, FontStyle.Bold)
                             Dim Sz As SizeF = e.Graphics.MeasureString(CleanLearningPlan(), LrgCFont, CInt(PrintContentWidth))
-                            Dim Hqz As Single = Sz.Height
-                            If YPosh + Hqz > MaxPageYPos Then
+                            If YPosh + Sz.Height > MaxPageYPos Then
                                 e.HasMorePages = True
                                 pageNo += 1
                                 Exit Do
@@ -1176,9 +1175,8 @@ Public Class Report
                             Dim HeadingFont = New Font(CFont.FontFamily, CFont.Size, FontStyle.Bold)
 
                             Dim Sz As SizeF = e.Graphics.MeasureString(DescribeSpeaking(), LrgCFont, CInt(PrintContentWidth))
-                            Dim Hqz As Single = Sz.Height
 
-                            If YPosh + Hqz > MaxPageYPos Then
+                            If YPosh + Sz.Height > MaxPageYPos Then
                                 e.HasMorePages = True
                                 pageNo += 1
                                 Exit Do
