@@ -168,7 +168,7 @@ Public Class Report
             Dim FormatCentering As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
             ' Far alignment right-aligns the text within its rectangle. It is used for the boxes
             ' at the right edge of the header and footer.
-            Dim FormatLeftAligned As New StringFormat With {.Alignment = StringAlignment.Far}
+            Dim FormatRightAligned As New StringFormat With {.Alignment = StringAlignment.Far}
 
 
             e.HasMorePages = False
@@ -332,16 +332,16 @@ Public Class Report
 
                     Dim TitleRec As New RectangleF(PageBottom, SpikePlotSt, CandColW, LineHt)
                     Dim CandNameRec As New RectangleF(PageBottom + DiffMrgn, SpikePlotSt + DiffWthVal, CandColW, LineHt)
-                    Dim CandDateRec As New RectangleF(PageBottom, SpikePlotSt + LineHt, CandColW, LineHt)
-                    Dim CandDateRecVal As New RectangleF(PageBottom + DiffMrgn, SpikePlotSt + LineHt + DiffWthVal, CandColW, LineHt)
-                    Dim CandNameBench As New RectangleF(PageBottom, SpikePlotSt + LineHt * 2, CandColW, LineHt)
-                    Dim CandNameBenchVal As New RectangleF(PageBottom + DiffMrgn, SpikePlotSt + LineHt * 2 + DiffWthVal, CandColW, LineHt)
+                    Dim GuideNameRec As New RectangleF(PageBottom, SpikePlotSt + LineHt, CandColW, LineHt)
+                    Dim GuideNameRecVal As New RectangleF(PageBottom + DiffMrgn, SpikePlotSt + LineHt + DiffWthVal, CandColW, LineHt)
+                    Dim CandDateRec As New RectangleF(PageBottom, SpikePlotSt + LineHt * 2, CandColW, LineHt)
+                    Dim CandDateRecVal As New RectangleF(PageBottom + DiffMrgn, SpikePlotSt + LineHt * 2 + DiffWthVal, CandColW, LineHt)
                     e.Graphics.DrawString("Candidate name:", QFont, FontBlk, TitleRec)
                     e.Graphics.DrawString(CandidateName, SubHeadingFont, FontBlk, CandNameRec)
-                    e.Graphics.DrawString("Assessor name:", QFont, FontBlk, CandDateRec)
-                    e.Graphics.DrawString(GuideName, SubHeadingFont, FontBlk, CandDateRecVal)
-                    e.Graphics.DrawString("Assessment date:", QFont, FontBlk, CandNameBench)
-                    e.Graphics.DrawString(DateStr, SubHeadingFont, FontBlk, CandNameBenchVal)
+                    e.Graphics.DrawString("Assessor name:", QFont, FontBlk, GuideNameRec)
+                    e.Graphics.DrawString(GuideName, SubHeadingFont, FontBlk, GuideNameRecVal)
+                    e.Graphics.DrawString("Assessment date:", QFont, FontBlk, CandDateRec)
+                    e.Graphics.DrawString(DateStr, SubHeadingFont, FontBlk, CandDateRecVal)
                 End If
 
                 'insert a line break TO SHOW IDEAL SAMPLE SIZE
@@ -354,10 +354,10 @@ Public Class Report
 
                     Dim RecBenchX1 As Single = LineX1 + LineL * 2
                     Dim RecBenchY1 As Single = YPos + IdealSampleSize / 4 + 10
-                    Dim RecBenchW As Single = IdealSampleSize / 2
-                    Dim RecBenchH As Single = PrintContentWidth - RecBenchX1
+                    Dim RecBenchH As Single = IdealSampleSize / 2
+                    Dim RecBenchW As Single = PrintContentWidth - RecBenchX1
                     Dim BenchTitle As String = $"Benchmark for {FrmBenchmarks.CourseName}"
-                    Dim RecBench As New RectangleF(RecBenchX1, RecBenchY1, RecBenchH, RecBenchW)
+                    Dim RecBench As New RectangleF(RecBenchX1, RecBenchY1, RecBenchW, RecBenchH)
                     e.Graphics.DrawString(BenchTitle, DescriptionFont, FontBlk, RecBench)
                     YPos += IdealSampleSize + MarginHeight
                 End If
@@ -1906,10 +1906,10 @@ PageFooter:
             Dim CLn As New RectangleF(FootMargin, FootLn, PageRecW, PageRecH)
             Dim CLn1 As New RectangleF(FootMargin, FootMargin, PageRecW, PageRecH)
             Dim PLn1 As New RectangleF(FootRightX, FootMargin, PageRecW, PageRecH)
-            e.Graphics.DrawString(PageNoTxt, DescriptionFont, FontBlk, PLn, FormatLeftAligned)
+            e.Graphics.DrawString(PageNoTxt, DescriptionFont, FontBlk, PLn, FormatRightAligned)
             e.Graphics.DrawString(CodeLn, DescriptionFont, FontBlk, CLn)
             e.Graphics.DrawString(CodeIDNoTxt, DescriptionFont, FontBlk, CLn1)
-            e.Graphics.DrawString(SoftwareNo, DescriptionFont, FontBlk, PLn1, FormatLeftAligned)
+            e.Graphics.DrawString(SoftwareNo, DescriptionFont, FontBlk, PLn1, FormatRightAligned)
 
             ' Over 100 pages the debug form is shown and no further pages are requested.
             If pageNo > 100 Then
