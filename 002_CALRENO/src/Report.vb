@@ -280,7 +280,7 @@ Public Class Report
 
                     Dim BlockMargX As Single = 5
                     Dim BlockMargY As Single = 5
-                    Dim BenchMargY As Single = 10
+                    Dim BlockGapX As Single = 10
                     Dim BlockX As Single = SpkPlotX + BlockMargX
                     Dim BlockY As Single = SpkPlotY + SpkPlotH
                     ' Block width is the column width less 5 on each side. The step at the end of
@@ -306,7 +306,7 @@ Public Class Report
                                 e.Graphics.DrawLine(DashPen, BlockX, BlockY - BenchH, BlockX + BlockW, BlockY - BenchH)
                             End If
                         End If
-                        BlockX += BlockW + BenchMargY
+                        BlockX += BlockW + BlockGapX
                     Next
 
 
@@ -586,8 +586,8 @@ Public Class Report
                     Case 2
                         If Settings.ChkBrkSkillOverview.Checked Then
                             ProgressData = {"SkillInfo", SkillTitle}
-                            Dim DescriptionH As String = DescribeSkill(SkillTitle)
-                            Dim DescriptionSz As SizeF = e.Graphics.MeasureString(DescriptionH, QFont, CInt(PrintContentWidth))
+                            Dim DescriptionTxt As String = DescribeSkill(SkillTitle)
+                            Dim DescriptionSz As SizeF = e.Graphics.MeasureString(DescriptionTxt, QFont, CInt(PrintContentWidth))
                             Dim P3 As Single = DescriptionSz.Height + YPos
                             If P3 > MaxPageYPos Then 'if page too long
                                 e.HasMorePages = True
@@ -596,7 +596,7 @@ Public Class Report
                             End If
                             Dim DescriptionRec As New RectangleF(PageBottom, YPos, PrintContentWidth, P3)
                             If Settings.ChkBrkSkillOverview.Checked Then
-                                e.Graphics.DrawString(DescriptionH, QFont, FontBlk, DescriptionRec)
+                                e.Graphics.DrawString(DescriptionTxt, QFont, FontBlk, DescriptionRec)
                                 YPos = P3
                             End If
                         End If
@@ -1290,10 +1290,10 @@ Public Class Report
                             For y As Integer = 1 To 4
                                 Dim ScoreY As Single = SpkPlotY + SpkScoreH * y
 
-                                Dim NoiseY As Single = ScoreY - SpkScoreH * 1.5
+                                Dim ScoreLblY As Single = ScoreY - SpkScoreH * 1.5
                                 e.Graphics.DrawLine(PenBlk, SpkPlotX, ScoreY, SpkPlotX + SpkPlotWt, ScoreY)
 
-                                Dim ScoreRec As New RectangleF(SpkLeft, NoiseY, SpkPlotX - SpkLeft, SpkScoreH)
+                                Dim ScoreRec As New RectangleF(SpkLeft, ScoreLblY, SpkPlotX - SpkLeft, SpkScoreH)
                                 e.Graphics.DrawString(PlotScores(ScoreLbl), IndicatorLabelFont, FontBlk, ScoreRec, FormatCentering)
                                 ScoreLbl += 1
                             Next
@@ -1326,7 +1326,7 @@ Public Class Report
                             'SHOW SCORE BLOCKS
                             Dim BlockMargX As Single = 10
                             Dim BlockMargY As Single = 10
-                            Dim BenchMargY As Single = 20
+                            Dim BlockGapX As Single = 20
                             Dim BlockX As Single = SpkPlotX + BlockMargX
                             Dim BlockY As Single = SpkPlotY + SpkPlotHt
                             ' Block and gap together fill one column, as in the summary plot. A
@@ -1349,7 +1349,7 @@ Public Class Report
                                     Dim Colour As LinearGradientBrush = GetSkillColour(SkillTitle, SkillBlock)
                                     e.Graphics.FillRectangle(Colour, SkillBlock)
                                 End If
-                                BlockX += BlockW + BenchMargY
+                                BlockX += BlockW + BlockGapX
                             Next
 
 
@@ -1622,8 +1622,8 @@ Public Class Report
                         ' Three font sizes are added below the measured text as spacing before the
                         ' next block.
                         Dim CText As Single = (QFont.Size * 3) + CHt
-                        Dim CRec As Single = YPos + CText
-                        If CRec > MaxPageYPos Then
+                        Dim YHT As Single = YPos + CText
+                        If YHT > MaxPageYPos Then
                             e.HasMorePages = True
                             pageNo += 1
                             Exit Do
@@ -1632,7 +1632,7 @@ Public Class Report
                         Dim APosp2Rec As New RectangleF(PageBottom, YPos, PrintContentWidth, CText)
 
                         e.Graphics.DrawString(ActivityTxt, QFont, FontBlk, APosp2Rec)
-                        YPos = CRec
+                        YPos = YHT
                         If Settings.ChkMap.Checked Then
                             ActivityNo = 39 'show map
                         Else
