@@ -2674,7 +2674,7 @@ PageFooter:
     ''' </summary>
     Public Shared Function WriteDiscrepancy() As String
         Dim sArr As Int16() = SimplifyResults()
-        Dim Scor As String() = {"Learning", "Reading", "Writing", "Oral Communication", "Numeracy", "Digital Literacy"}
+        Dim SkillNames As String() = {"Learning", "Reading", "Writing", "Oral Communication", "Numeracy", "Digital Literacy"}
 
         Dim AboveBenchmark As New List(Of String)
         Dim BelowBenchmark As New List(Of String)
@@ -2683,9 +2683,9 @@ PageFooter:
             Dim b As Int16 = FrmBenchmarks.BenchmarkSummary(i)
             If b = 0 Then Continue For 'DON'T WORRY ABOUT BENCHMARKS THAT AREN'T NEEDED
             If b > sArr(i) Then 'INSUFFICIENT. NOT REACHED BENCHMARK LEVEL
-                BelowBenchmark.Add(Scor(i))
+                BelowBenchmark.Add(SkillNames(i))
             Else 'REACHED BENCHMARK LEVEL
-                AboveBenchmark.Add(Scor(i))
+                AboveBenchmark.Add(SkillNames(i))
             End If
         Next
 
@@ -2731,11 +2731,11 @@ PageFooter:
     ''' throws.
     ''' </summary>
     Public Shared Function SimplifyResults() As Int16()
-        Dim i As String() = LLN4U.SimplifyResults(ResultScores).Split("|")
+        Dim Parts As String() = LLN4U.SimplifyResults(ResultScores).Split("|")
 
         Dim sArr(5) As Int16
         For s As Integer = 0 To 5
-            sArr(s) = Int16.Parse(i(s))
+            sArr(s) = Int16.Parse(Parts(s))
         Next
         Return sArr
     End Function
@@ -2767,17 +2767,17 @@ PageFooter:
         Dim ActivityImages As New List(Of Image)
         Dim ActivityTexts As New List(Of String)
 
-        For Each Section1Ass As Object() In History
-            If Section1Ass(5) = mode Then
+        For Each Attempt As Object() In History
+            If Attempt(5) = mode Then
 
-                Dim CurrentImage As Image = Section1Ass(4)
+                Dim CurrentImage As Image = Attempt(4)
                 Dim ImgMeasurements As Int32 = CurrentImage.Width + CurrentImage.Height
 
                 ' Entries whose image width plus height is 34 are left out together with their
                 ' text, so the two arrays stay index-aligned.
                 If ImgMeasurements <> 34 Then 'REMOVE WHITE IMAGES
                     ActivityImages.Add(CurrentImage)
-                    ActivityTexts.Add(WriteResultTxt(Section1Ass))
+                    ActivityTexts.Add(WriteResultTxt(Attempt))
                 End If
 
             End If
@@ -3093,7 +3093,7 @@ PageFooter:
         HistInd = History.FindIndex(Function(h) h(4) Is BottomImage)
         'GET IMAGE PATH
         Dim ResultPasser As Boolean = History(HistInd)(1)
-        Dim CornerPath As Bitmap = Image.FromStream(IO.File.OpenRead($"{LLN4U.Root}\content\section3\img\{GetCorrectionMark(ResultPasser)}.png"))
+        Dim CornerMark As Bitmap = Image.FromStream(IO.File.OpenRead($"{LLN4U.Root}\content\section3\img\{GetCorrectionMark(ResultPasser)}.png"))
 
         Dim NewImage = New Bitmap(BottomImage.Width, BottomImage.Height)
         Dim NewImageW As Double
@@ -3118,7 +3118,7 @@ PageFooter:
             'CREATE PNG WITH OVERLAY
             'USE THE BASE IMAGE AND GRAPHIC
             ImagePngFusion.DrawImage(BottomImage, New Point(0, 0))
-            ImagePngFusion.DrawImage(CornerPath, New Rectangle(NewImageX, NewImageY, NewImageW, NewImageH))
+            ImagePngFusion.DrawImage(CornerMark, New Rectangle(NewImageX, NewImageY, NewImageW, NewImageH))
         End Using
 
         Return NewImage
@@ -3127,10 +3127,10 @@ PageFooter:
     'SHIFT MARK LEFT IF IT CLASHES WITH AXMARKER
     Public Shared Function IsMarkerShifted(HistInd As Short) As Double
         ' Shifts only for level -2, activity 1 and indicator 6 (History indexes 2, 0 and 3).
-        Dim y As Short = CShort(History(HistInd)(3))
-        Dim x As Short = CShort(History(HistInd)(2))
-        Dim a As Short = CShort(History(HistInd)(0))
-        Return If(x = -2 And a = 1 AndAlso y = 6, 0.2, 0.0)
+        Dim Ind As Short = CShort(History(HistInd)(3))
+        Dim Lvl As Short = CShort(History(HistInd)(2))
+        Dim Act As Short = CShort(History(HistInd)(0))
+        Return If(Lvl = -2 And Act = 1 AndAlso Ind = 6, 0.2, 0.0)
     End Function
 
     Public Shared Function GetCorrectionMark(passed As Boolean) As String
