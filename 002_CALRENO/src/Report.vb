@@ -1843,7 +1843,7 @@ Public Class Report
                                 ' transforms build on each other on the Graphics object.
                                 .TranslateTransform(CurrentX + (BoxWt / 2), CurrentY + (BoxHt / 2))
                                 .RotateTransform(45)
-                                .DrawString($"{MapDetails8(S - 1)}", DescriptionFont, FontBlk, New PointF(CSng(-BoxWt / 2) + ActNumTitlebyHt, CSng(-BoxHt / 2) + ActNumTitlebyWd))
+                                .DrawString($"{MapDetails8(S - 1)}", DescriptionFont, FontBlk, New PointF((-BoxWt / 2) + ActNumTitlebyHt, (-BoxHt / 2) + ActNumTitlebyWd))
                                 .Transform = PageTransform
                             End With
 
@@ -1856,7 +1856,7 @@ Public Class Report
                         ' PageBottom at 100: the swatch is at 120, "Assessor score" at 180, the
                         ' dotted line runs 330 to 380, "Benchmark" is at 390, the dash-dot line
                         ' runs 540 to 600, and "Overall ranking" is at 600.
-                        Dim HeadWt As Single() = {CSng(PageBottom + 20), 60, 150, 60, 150, 60, 150}
+                        Dim HeadWt As Single() = {PageBottom + 20, 60, 150, 60, 150, 60, 150}
 
                         ' The legend row sits 120 below the map, inside the 150 reserved by D.
                         Dim ScoreBGY As Single = YPos + MapHt + 120
@@ -2283,7 +2283,7 @@ PageFooter:
             'SHOW GREY SCALED FOR PRINTING
             Return New LinearGradientBrush(rect, Color.LightGray, Color.DarkGray, 90.0F)
         End If
-        Dim ColourRect() As Int16 = {CInt(rect.X), CInt(rect.Y), CInt(rect.Width), CInt(rect.Height)} 'used to generate gradients
+        Dim ColourRect() As Int16 = {rect.X, rect.Y, rect.Width, rect.Height} 'used to generate gradients
         Select Case ref
             Case "Learning"
                 Return New LinearGradientBrush(rect, Color.FromArgb(255, 200, 65), Color.FromArgb(218, 171, 0), 90.0F)
@@ -2307,7 +2307,7 @@ PageFooter:
     ''' check here; the summary plot calls it only for blocks with positive height.
     ''' </summary>
     Public Function GetBlockColour(ref As Int16, rect As Rectangle) As LinearGradientBrush
-        Dim ColourRect() As Int16 = {CInt(rect.X), CInt(rect.Y), CInt(rect.Width), CInt(rect.Height)} 'used to generate gradients
+        Dim ColourRect() As Int16 = {rect.X, rect.Y, rect.Width, rect.Height} 'used to generate gradients
         If Greyscale Then
             'SHOW GREY SCALED FOR PRINTING
             Return New LinearGradientBrush(rect, Color.LightGray, Color.DarkGray, 90.0F)
