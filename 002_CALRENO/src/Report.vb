@@ -1729,9 +1729,9 @@ Public Class Report
                             ' The bar rises from the map bottom by that many rows. The grid loop
                             ' left CurrentY at the map bottom and CurrentX at the first data
                             ' column.
-                            Dim ScoreToHeight As Single = Grade * BoxHt
-                            Dim BaseY As Single = CurrentY - ScoreToHeight
-                            Dim BlockRec As Rectangle = New Rectangle(CurrentX + (BoxWt * x), BaseY, BoxWt, ScoreToHeight)
+                            Dim BarHt As Single = Grade * BoxHt
+                            Dim BaseY As Single = CurrentY - BarHt
+                            Dim BlockRec As Rectangle = New Rectangle(CurrentX + (BoxWt * x), BaseY, BoxWt, BarHt)
                             Dim Skl As String
 
                             ' Column 0 takes the learning colour, columns 1 to 5 the writing
@@ -1935,12 +1935,12 @@ PageFooter:
     ''' same as not assessed.
     ''' </summary>
     Public Function SearchForScore(IndicatorA As Short, ActivityA As Short) As Short
-        For Each SinA As Object() In History
-            Dim TypeA As Short = SinA(3) 'GET THE CORRECT INDICATOR AND ACTIVITY NUMBERS FROM SECTION 3
-            Dim ActA As Short = SinA(0)
-            Dim ThisScore As Short = SinA(2)
-            Dim SectionA As Short = SinA(5)
-            If SectionA = 3 AndAlso (IndicatorA = TypeA And ActivityA = ActA) Then
+        For Each Attempt As Object() In History
+            Dim IndA As Short = Attempt(3) 'GET THE CORRECT INDICATOR AND ACTIVITY NUMBERS FROM SECTION 3
+            Dim ActA As Short = Attempt(0)
+            Dim ThisScore As Short = Attempt(2)
+            Dim SectionA As Short = Attempt(5)
+            If SectionA = 3 AndAlso (IndicatorA = IndA And ActivityA = ActA) Then
                 Return ThisScore
             End If
 
