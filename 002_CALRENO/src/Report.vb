@@ -168,7 +168,7 @@ Public Class Report
             Dim FormatCentering As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
             ' Far alignment right-aligns the text within its rectangle. It is used for the boxes
             ' at the right edge of the header and footer.
-            Dim FormatLeftAligned As New StringFormat With {.Alignment = StringAlignment.Far}
+            Dim FormatRightAligned As New StringFormat With {.Alignment = StringAlignment.Far}
 
 
             e.HasMorePages = False
@@ -272,7 +272,7 @@ Public Class Report
                     Next
 
                     'SHOW SCORE BLOCKS
-                    Dim TotalSkillScore() As Int16 = SimpifyResults()
+                    Dim TotalSkillScore() As Int16 = SimplifyResults()
                     ' Reloads the summary before reading it, so a change made in the benchmarks
                     ' dialog appears on the next refresh.
                     FrmBenchmarks.ImportBenchmarkSummary()
@@ -280,7 +280,7 @@ Public Class Report
 
                     Dim BlockMargX As Single = 5
                     Dim BlockMargY As Single = 5
-                    Dim BenchMargY As Single = 10
+                    Dim BlockGapX As Single = 10
                     Dim BlockX As Single = SpkPlotX + BlockMargX
                     Dim BlockY As Single = SpkPlotY + SpkPlotH
                     ' Block width is the column width less 5 on each side. The step at the end of
@@ -306,7 +306,7 @@ Public Class Report
                                 e.Graphics.DrawLine(DashPen, BlockX, BlockY - BenchH, BlockX + BlockW, BlockY - BenchH)
                             End If
                         End If
-                        BlockX += BlockW + BenchMargY
+                        BlockX += BlockW + BlockGapX
                     Next
 
 
@@ -332,16 +332,16 @@ Public Class Report
 
                     Dim TitleRec As New RectangleF(PageBottom, SpikePlotSt, CandColW, LineHt)
                     Dim CandNameRec As New RectangleF(PageBottom + DiffMrgn, SpikePlotSt + DiffWthVal, CandColW, LineHt)
-                    Dim CandDateRec As New RectangleF(PageBottom, SpikePlotSt + LineHt, CandColW, LineHt)
-                    Dim CandDateRecVal As New RectangleF(PageBottom + DiffMrgn, SpikePlotSt + LineHt + DiffWthVal, CandColW, LineHt)
-                    Dim CandNameBench As New RectangleF(PageBottom, SpikePlotSt + LineHt * 2, CandColW, LineHt)
-                    Dim CandNameBenchVal As New RectangleF(PageBottom + DiffMrgn, SpikePlotSt + LineHt * 2 + DiffWthVal, CandColW, LineHt)
+                    Dim GuideNameRec As New RectangleF(PageBottom, SpikePlotSt + LineHt, CandColW, LineHt)
+                    Dim GuideNameRecVal As New RectangleF(PageBottom + DiffMrgn, SpikePlotSt + LineHt + DiffWthVal, CandColW, LineHt)
+                    Dim CandDateRec As New RectangleF(PageBottom, SpikePlotSt + LineHt * 2, CandColW, LineHt)
+                    Dim CandDateRecVal As New RectangleF(PageBottom + DiffMrgn, SpikePlotSt + LineHt * 2 + DiffWthVal, CandColW, LineHt)
                     e.Graphics.DrawString("Candidate name:", QFont, FontBlk, TitleRec)
                     e.Graphics.DrawString(CandidateName, SubHeadingFont, FontBlk, CandNameRec)
-                    e.Graphics.DrawString("Assessor name:", QFont, FontBlk, CandDateRec)
-                    e.Graphics.DrawString(GuideName, SubHeadingFont, FontBlk, CandDateRecVal)
-                    e.Graphics.DrawString("Assessment date:", QFont, FontBlk, CandNameBench)
-                    e.Graphics.DrawString(DateStr, SubHeadingFont, FontBlk, CandNameBenchVal)
+                    e.Graphics.DrawString("Assessor name:", QFont, FontBlk, GuideNameRec)
+                    e.Graphics.DrawString(GuideName, SubHeadingFont, FontBlk, GuideNameRecVal)
+                    e.Graphics.DrawString("Assessment date:", QFont, FontBlk, CandDateRec)
+                    e.Graphics.DrawString(DateStr, SubHeadingFont, FontBlk, CandDateRecVal)
                 End If
 
                 'insert a line break TO SHOW IDEAL SAMPLE SIZE
@@ -354,10 +354,10 @@ Public Class Report
 
                     Dim RecBenchX1 As Single = LineX1 + LineL * 2
                     Dim RecBenchY1 As Single = YPos + IdealSampleSize / 4 + 10
-                    Dim RecBenchW As Single = IdealSampleSize / 2
-                    Dim RecBenchH As Single = PrintContentWidth - RecBenchX1
+                    Dim RecBenchH As Single = IdealSampleSize / 2
+                    Dim RecBenchW As Single = PrintContentWidth - RecBenchX1
                     Dim BenchTitle As String = $"Benchmark for {FrmBenchmarks.CourseName}"
-                    Dim RecBench As New RectangleF(RecBenchX1, RecBenchY1, RecBenchH, RecBenchW)
+                    Dim RecBench As New RectangleF(RecBenchX1, RecBenchY1, RecBenchW, RecBenchH)
                     e.Graphics.DrawString(BenchTitle, DescriptionFont, FontBlk, RecBench)
                     YPos += IdealSampleSize + MarginHeight
                 End If
@@ -388,7 +388,7 @@ Public Class Report
             Dim IndNo As Integer = 0
             Dim SkillTitle As String = ""
             Dim IndPt() As Int16 = {}
-            Dim CActivty As Int16 = 0
+            Dim CActivity As Int16 = 0
 
             ' Text left over from the previous page prints before any step runs. If it still does
             ' not fit, only the characters that fit are drawn and the page ends after its footer.
@@ -463,13 +463,13 @@ Public Class Report
                     ActivityNo = 9
                     ' Restores the position within the shared activity arrays, so a resumed page
                     ' continues at the same activity.
-                    CActivty = ProgressData(1)
+                    CActivity = ProgressData(1)
                 Case "History2Content"
                     ActivityNo = 10
-                    CActivty = ProgressData(1)
+                    CActivity = ProgressData(1)
                 Case "History2Result"
                     ActivityNo = 11
-                    CActivty = ProgressData(1)
+                    CActivity = ProgressData(1)
                 Case "Activity2Txt"
                     ActivityNo = 12
                 Case "Activity3HeadingBig"
@@ -478,10 +478,10 @@ Public Class Report
                     ActivityNo = 14
                 Case "Activity3HeadingSmall"
                     ActivityNo = 15
-                    CActivty = ProgressData(1)
+                    CActivity = ProgressData(1)
                 Case "History3Content"
                     ActivityNo = 16
-                    CActivty = ProgressData(1)
+                    CActivity = ProgressData(1)
                 Case "WritingActivityHeading"
                     ActivityNo = 17
                 Case "WritingActivityContent"
@@ -586,8 +586,8 @@ Public Class Report
                     Case 2
                         If Settings.ChkBrkSkillOverview.Checked Then
                             ProgressData = {"SkillInfo", SkillTitle}
-                            Dim DescriptionH As String = DescribeSkill(SkillTitle)
-                            Dim DescriptionSz As SizeF = e.Graphics.MeasureString(DescriptionH, QFont, CInt(PrintContentWidth))
+                            Dim DescriptionTxt As String = DescribeSkill(SkillTitle)
+                            Dim DescriptionSz As SizeF = e.Graphics.MeasureString(DescriptionTxt, QFont, CInt(PrintContentWidth))
                             Dim P3 As Single = DescriptionSz.Height + YPos
                             If P3 > MaxPageYPos Then 'if page too long
                                 e.HasMorePages = True
@@ -596,7 +596,7 @@ Public Class Report
                             End If
                             Dim DescriptionRec As New RectangleF(PageBottom, YPos, PrintContentWidth, P3)
                             If Settings.ChkBrkSkillOverview.Checked Then
-                                e.Graphics.DrawString(DescriptionH, QFont, FontBlk, DescriptionRec)
+                                e.Graphics.DrawString(DescriptionTxt, QFont, FontBlk, DescriptionRec)
                                 YPos = P3
                             End If
                         End If
@@ -835,10 +835,10 @@ Public Class Report
                             ActivityNo = 13
                         End If
                     Case 9 'heading (also gets amalgamated together in a loop, hence the 2 stage counter)
-                        ' CActivty starts at 0 on a fresh page and is restored from ProgressData
+                        ' CActivity starts at 0 on a fresh page and is restored from ProgressData
                         ' on a resumed page.
-                        If CActivty < UniqueActivitiesImg.Count Then
-                            ProgressData = {"Activity2HeadingSmall", CActivty}
+                        If CActivity < UniqueActivitiesImg.Count Then
+                            ProgressData = {"Activity2HeadingSmall", CActivity}
 
                             Dim HeadingH As Single = CFont.Size + HeadingMargin 'description name
                             Dim YPosh As Single = YPos + HeadingH
@@ -853,7 +853,7 @@ Public Class Report
 
 
                             Dim HeadingRec As New RectangleF(PageBottom, YPos, PrintContentWidth, HeadingH)
-                            e.Graphics.DrawString($"Activity {CActivty + 1}", CFont, FontBlk, HeadingRec)
+                            e.Graphics.DrawString($"Activity {CActivity + 1}", CFont, FontBlk, HeadingRec)
                             YPos = YPosh
                             ' The result text (step 11) comes before the image (step 10), and step
                             ' 10 moves on to the next activity.
@@ -863,7 +863,7 @@ Public Class Report
                         End If
                     Case 10
                         'Activity 2 image
-                        ProgressData = {"History2Content", CActivty}
+                        ProgressData = {"History2Content", CActivity}
                         ' Image height is half the content width, which is 325 for a 650 wide
                         ' area.
                         Dim ImShHt As Single = PrintContentWidth / 2
@@ -873,7 +873,7 @@ Public Class Report
                             pageNo += 1
                             Exit Do
                         End If
-                        Dim ActivityImg As Image = OverlayImage(UniqueActivitiesImg(CActivty), CActivty)
+                        Dim ActivityImg As Image = OverlayImage(UniqueActivitiesImg(CActivity), CActivity)
                         If Greyscale Then ActivityImg = BlackAndWhite(ActivityImg)
                         Dim ImShRec As Rectangle = New Rectangle(PageBottom, YPos, PrintContentWidth, ImShHt)
                         e.Graphics.DrawImage(ActivityImg, ImShRec)
@@ -881,14 +881,14 @@ Public Class Report
                         YPos += ImShHt + MarginHeight
                         ' Moving on only after the image means a break before the image redraws
                         ' just the image on the next page, not its heading.
-                        CActivty += 1
+                        CActivity += 1
                         ActivityNo = 9
                     Case 11
                         'visibility will have been edited already into a text string
-                        ProgressData = {"History2Result", CActivty}
+                        ProgressData = {"History2Result", CActivity}
                         ' Line breaks are removed and double spaces are collapsed in one pass, so
                         ' the label prints as one paragraph. A label of "*" prints nothing.
-                        Dim Txt As String = UniqueActivitiesLbl(CActivty).Replace(vbCr, "").Replace(vbLf, "").Replace("  ", " ")
+                        Dim Txt As String = UniqueActivitiesLbl(CActivity).Replace(vbCr, "").Replace(vbLf, "").Replace("  ", " ")
                         If Txt <> "*" Then
                             Dim CSz As SizeF = e.Graphics.MeasureString(Txt, QFont, CInt(PrintContentWidth))
                             Dim TxtHt As Single = CSz.Height
@@ -932,10 +932,10 @@ Public Class Report
 
                     Case 13
                         If Settings.ChkS3.Checked And Settings.ChkRepAssAss.Checked And FinishedSection3() Then
-                            ' CActivty restarts because the shared arrays are replaced with
+                            ' CActivity restarts because the shared arrays are replaced with
                             ' section 3 entries. Resumed pages in steps 15 and 16 rely on the
                             ' arrays still holding those entries.
-                            CActivty = 0
+                            CActivity = 0
                             MakeUniqueActivities(3)
                             ProgressData = {"Activity3HeadingBig"}
 
@@ -974,8 +974,8 @@ Public Class Report
                         YPos = YHT
                         ActivityNo = 15
                     Case 15
-                        If CActivty < UniqueActivitiesImg.Count Then
-                            ProgressData = {"Activity3HeadingSmall", CActivty}
+                        If CActivity < UniqueActivitiesImg.Count Then
+                            ProgressData = {"Activity3HeadingSmall", CActivity}
 
                             Dim HeadingH As Single = CFont.Size + HeadingMargin 'description name
                             Dim YPosh As Single = YPos + HeadingH
@@ -988,14 +988,14 @@ Public Class Report
 
 
                             Dim HeadingRec As New RectangleF(PageBottom, YPos, PrintContentWidth, HeadingH)
-                            e.Graphics.DrawString($"Response {CActivty + 1}", CFont, FontBlk, HeadingRec)
+                            e.Graphics.DrawString($"Response {CActivity + 1}", CFont, FontBlk, HeadingRec)
                             YPos = YPosh
                             ActivityNo = 16
                         Else
                             ActivityNo = 25
                         End If
                     Case 16
-                        ProgressData = {"History3Content", CActivty}
+                        ProgressData = {"History3Content", CActivity}
                         Dim ImShHt As Single = PrintContentWidth / 2
 
                         If ImShHt + YPos + MarginHeight > MaxPageYPos Then
@@ -1003,13 +1003,13 @@ Public Class Report
                             pageNo += 1
                             Exit Do
                         End If
-                        Dim ActivityImg As Image = UniqueActivitiesImg(CActivty)
+                        Dim ActivityImg As Image = UniqueActivitiesImg(CActivity)
                         Dim ImShRec As Rectangle = New Rectangle(PageBottom, YPos, PrintContentWidth, ImShHt)
                         If Greyscale Then ActivityImg = BlackAndWhite(ActivityImg)
                         e.Graphics.DrawImage(ActivityImg, ImShRec)
                         e.Graphics.DrawRectangle(PlotFill, ImShRec)
                         YPos += ImShHt + MarginHeight
-                        CActivty += 1
+                        CActivity += 1
                         ActivityNo = 15
                     Case 17
                         If Settings.ChkWtgTask.Checked Then
@@ -1097,8 +1097,7 @@ Public Class Report
                             Dim YPosh As Single = YPos + HeadingH
                             Dim HeadingFont = New Font(CFont.FontFamily, CFont.Size, FontStyle.Bold)
                             Dim Sz As SizeF = e.Graphics.MeasureString(CleanLearningPlan(), LrgCFont, CInt(PrintContentWidth))
-                            Dim Hqz As Single = Sz.Height
-                            If YPosh + Hqz > MaxPageYPos Then
+                            If YPosh + Sz.Height > MaxPageYPos Then
                                 e.HasMorePages = True
                                 pageNo += 1
                                 Exit Do
@@ -1169,16 +1168,15 @@ Public Class Report
 
                     Case 21
                         If Settings.ChkLrgPlan.Checked And HighestSpeaking > -1 Then
-                            CActivty = 0
+                            CActivity = 0
                             ProgressData = {"SpeakingActivityHeading"}
                             Dim HeadingH As Single = SFont.Size + HeadingMargin 'description name
                             Dim YPosh As Single = YPos + HeadingH
                             Dim HeadingFont = New Font(CFont.FontFamily, CFont.Size, FontStyle.Bold)
 
                             Dim Sz As SizeF = e.Graphics.MeasureString(DescribeSpeaking(), LrgCFont, CInt(PrintContentWidth))
-                            Dim Hqz As Single = Sz.Height
 
-                            If YPosh + Hqz > MaxPageYPos Then
+                            If YPosh + Sz.Height > MaxPageYPos Then
                                 e.HasMorePages = True
                                 pageNo += 1
                                 Exit Do
@@ -1292,10 +1290,10 @@ Public Class Report
                             For y As Integer = 1 To 4
                                 Dim ScoreY As Single = SpkPlotY + SpkScoreH * y
 
-                                Dim NoiseY As Single = ScoreY - SpkScoreH * 1.5
+                                Dim ScoreLblY As Single = ScoreY - SpkScoreH * 1.5
                                 e.Graphics.DrawLine(PenBlk, SpkPlotX, ScoreY, SpkPlotX + SpkPlotWt, ScoreY)
 
-                                Dim ScoreRec As New RectangleF(SpkLeft, NoiseY, SpkPlotX - SpkLeft, SpkScoreH)
+                                Dim ScoreRec As New RectangleF(SpkLeft, ScoreLblY, SpkPlotX - SpkLeft, SpkScoreH)
                                 e.Graphics.DrawString(PlotScores(ScoreLbl), IndicatorLabelFont, FontBlk, ScoreRec, FormatCentering)
                                 ScoreLbl += 1
                             Next
@@ -1328,7 +1326,7 @@ Public Class Report
                             'SHOW SCORE BLOCKS
                             Dim BlockMargX As Single = 10
                             Dim BlockMargY As Single = 10
-                            Dim BenchMargY As Single = 20
+                            Dim BlockGapX As Single = 20
                             Dim BlockX As Single = SpkPlotX + BlockMargX
                             Dim BlockY As Single = SpkPlotY + SpkPlotHt
                             ' Block and gap together fill one column, as in the summary plot. A
@@ -1351,7 +1349,7 @@ Public Class Report
                                     Dim Colour As LinearGradientBrush = GetSkillColour(SkillTitle, SkillBlock)
                                     e.Graphics.FillRectangle(Colour, SkillBlock)
                                 End If
-                                BlockX += BlockW + BenchMargY
+                                BlockX += BlockW + BlockGapX
                             Next
 
 
@@ -1624,8 +1622,8 @@ Public Class Report
                         ' Three font sizes are added below the measured text as spacing before the
                         ' next block.
                         Dim CText As Single = (QFont.Size * 3) + CHt
-                        Dim CRec As Single = YPos + CText
-                        If CRec > MaxPageYPos Then
+                        Dim YHT As Single = YPos + CText
+                        If YHT > MaxPageYPos Then
                             e.HasMorePages = True
                             pageNo += 1
                             Exit Do
@@ -1634,7 +1632,7 @@ Public Class Report
                         Dim APosp2Rec As New RectangleF(PageBottom, YPos, PrintContentWidth, CText)
 
                         e.Graphics.DrawString(ActivityTxt, QFont, FontBlk, APosp2Rec)
-                        YPos = CRec
+                        YPos = YHT
                         If Settings.ChkMap.Checked Then
                             ActivityNo = 39 'show map
                         Else
@@ -1731,9 +1729,9 @@ Public Class Report
                             ' The bar rises from the map bottom by that many rows. The grid loop
                             ' left CurrentY at the map bottom and CurrentX at the first data
                             ' column.
-                            Dim ScoreToHeight As Single = Grade * BoxHt
-                            Dim BaseY As Single = CurrentY - ScoreToHeight
-                            Dim BlockRec As Rectangle = New Rectangle(CurrentX + (BoxWt * x), BaseY, BoxWt, ScoreToHeight)
+                            Dim BarHt As Single = Grade * BoxHt
+                            Dim BaseY As Single = CurrentY - BarHt
+                            Dim BlockRec As Rectangle = New Rectangle(CurrentX + (BoxWt * x), BaseY, BoxWt, BarHt)
                             Dim Skl As String
 
                             ' Column 0 takes the learning colour, columns 1 to 5 the writing
@@ -1845,7 +1843,7 @@ Public Class Report
                                 ' transforms build on each other on the Graphics object.
                                 .TranslateTransform(CurrentX + (BoxWt / 2), CurrentY + (BoxHt / 2))
                                 .RotateTransform(45)
-                                .DrawString($"{MapDetails8(S - 1)}", DescriptionFont, FontBlk, New PointF(CSng(-BoxWt / 2) + ActNumTitlebyHt, CSng(-BoxHt / 2) + ActNumTitlebyWd))
+                                .DrawString($"{MapDetails8(S - 1)}", DescriptionFont, FontBlk, New PointF((-BoxWt / 2) + ActNumTitlebyHt, (-BoxHt / 2) + ActNumTitlebyWd))
                                 .Transform = PageTransform
                             End With
 
@@ -1858,7 +1856,7 @@ Public Class Report
                         ' PageBottom at 100: the swatch is at 120, "Assessor score" at 180, the
                         ' dotted line runs 330 to 380, "Benchmark" is at 390, the dash-dot line
                         ' runs 540 to 600, and "Overall ranking" is at 600.
-                        Dim HeadWt As Single() = {CSng(PageBottom + 20), 60, 150, 60, 150, 60, 150}
+                        Dim HeadWt As Single() = {PageBottom + 20, 60, 150, 60, 150, 60, 150}
 
                         ' The legend row sits 120 below the map, inside the 150 reserved by D.
                         Dim ScoreBGY As Single = YPos + MapHt + 120
@@ -1908,10 +1906,10 @@ PageFooter:
             Dim CLn As New RectangleF(FootMargin, FootLn, PageRecW, PageRecH)
             Dim CLn1 As New RectangleF(FootMargin, FootMargin, PageRecW, PageRecH)
             Dim PLn1 As New RectangleF(FootRightX, FootMargin, PageRecW, PageRecH)
-            e.Graphics.DrawString(PageNoTxt, DescriptionFont, FontBlk, PLn, FormatLeftAligned)
+            e.Graphics.DrawString(PageNoTxt, DescriptionFont, FontBlk, PLn, FormatRightAligned)
             e.Graphics.DrawString(CodeLn, DescriptionFont, FontBlk, CLn)
             e.Graphics.DrawString(CodeIDNoTxt, DescriptionFont, FontBlk, CLn1)
-            e.Graphics.DrawString(SoftwareNo, DescriptionFont, FontBlk, PLn1, FormatLeftAligned)
+            e.Graphics.DrawString(SoftwareNo, DescriptionFont, FontBlk, PLn1, FormatRightAligned)
 
             ' Over 100 pages the debug form is shown and no further pages are requested.
             If pageNo > 100 Then
@@ -1937,12 +1935,12 @@ PageFooter:
     ''' same as not assessed.
     ''' </summary>
     Public Function SearchForScore(IndicatorA As Short, ActivityA As Short) As Short
-        For Each SinA As Object() In History
-            Dim TypeA As Short = SinA(3) 'GET THE CORRECT INDICATOR AND ACTIVITY NUMBERS FROM SECTION 3
-            Dim ActA As Short = SinA(0)
-            Dim ThisScore As Short = SinA(2)
-            Dim SectionA As Short = SinA(5)
-            If SectionA = 3 AndAlso (IndicatorA = TypeA And ActivityA = ActA) Then
+        For Each Attempt As Object() In History
+            Dim IndA As Short = Attempt(3) 'GET THE CORRECT INDICATOR AND ACTIVITY NUMBERS FROM SECTION 3
+            Dim ActA As Short = Attempt(0)
+            Dim ThisScore As Short = Attempt(2)
+            Dim SectionA As Short = Attempt(5)
+            If SectionA = 3 AndAlso (IndicatorA = IndA And ActivityA = ActA) Then
                 Return ThisScore
             End If
 
@@ -2285,7 +2283,7 @@ PageFooter:
             'SHOW GREY SCALED FOR PRINTING
             Return New LinearGradientBrush(rect, Color.LightGray, Color.DarkGray, 90.0F)
         End If
-        Dim ColourRect() As Int16 = {CInt(rect.X), CInt(rect.Y), CInt(rect.Width), CInt(rect.Height)} 'used to generate gradients
+        Dim ColourRect() As Int16 = {rect.X, rect.Y, rect.Width, rect.Height} 'used to generate gradients
         Select Case ref
             Case "Learning"
                 Return New LinearGradientBrush(rect, Color.FromArgb(255, 200, 65), Color.FromArgb(218, 171, 0), 90.0F)
@@ -2309,7 +2307,7 @@ PageFooter:
     ''' check here; the summary plot calls it only for blocks with positive height.
     ''' </summary>
     Public Function GetBlockColour(ref As Int16, rect As Rectangle) As LinearGradientBrush
-        Dim ColourRect() As Int16 = {CInt(rect.X), CInt(rect.Y), CInt(rect.Width), CInt(rect.Height)} 'used to generate gradients
+        Dim ColourRect() As Int16 = {rect.X, rect.Y, rect.Width, rect.Height} 'used to generate gradients
         If Greyscale Then
             'SHOW GREY SCALED FOR PRINTING
             Return New LinearGradientBrush(rect, Color.LightGray, Color.DarkGray, 90.0F)
@@ -2385,7 +2383,7 @@ PageFooter:
         Dim BroadDescription As String = $"The evaluation covered learning, reading, writing, oral communication, and numeracy skills and mapped them to the Australian Core Skills Framework. Additionally, {CandidateName}'s abilities were compared to the Australian Digital Literacy Skills Framework."
         Dim NarrowDescription As String = ""
         If Settings.ChkRepBench.Checked And FrmBenchmarks.CourseName <> "" Then
-            NarrowDescription = $"{vbNewLine}{vbNewLine}The report aims to determine {CandidateName}'s proficiency level in the skills needed to participate in the course '{FrmBenchmarks.CourseName}'. {WriteDiscrepency()}"
+            NarrowDescription = $"{vbNewLine}{vbNewLine}The report aims to determine {CandidateName}'s proficiency level in the skills needed to participate in the course '{FrmBenchmarks.CourseName}'. {WriteDiscrepancy()}"
 
         End If
 
@@ -2436,7 +2434,7 @@ PageFooter:
                 Dim Part1 As Short = ResultScores(1)
                 Dim Part2 As Short = ResultScores(2)
                 D &= $"{vbNewLine}{vbNewLine}Learning is assessed across two indicators (see below), "
-                D += DescribeSkillRestults(skill.ToLower, Part1, Part2, Bench)
+                D += DescribeSkillResults(skill.ToLower, Part1, Part2, Bench)
                 Return D
 
             Case "Reading"
@@ -2450,7 +2448,7 @@ PageFooter:
                 Dim Part1 As Short = ResultScores(3)
                 Dim Part2 As Short = ResultScores(4)
                 D &= $"{vbNewLine}{vbNewLine}Reading is assessed across two indicators (see below), "
-                D += DescribeSkillRestults(skill.ToLower, Part1, Part2, Bench)
+                D += DescribeSkillResults(skill.ToLower, Part1, Part2, Bench)
                 Return D
             Case "Writing"
                 Dim Bench As Int16 = FrmBenchmarks.BenchmarkSummary(2)
@@ -2463,7 +2461,7 @@ PageFooter:
                 Dim Part1 As Short = ResultScores(5)
                 Dim Part2 As Short = ResultScores(6)
                 D &= $"{vbNewLine}{vbNewLine}Writing is assessed across two indicators (see below), "
-                D += DescribeSkillRestults(skill.ToLower, Part1, Part2, Bench)
+                D += DescribeSkillResults(skill.ToLower, Part1, Part2, Bench)
                 Return D
             Case "Oral Communication"
                 Dim Bench As Int16 = FrmBenchmarks.BenchmarkSummary(3)
@@ -2476,7 +2474,7 @@ PageFooter:
                 Dim Part1 As Short = ResultScores(7)
                 Dim Part2 As Short = ResultScores(8)
                 D &= $"{vbNewLine}{vbNewLine}Oral communication is assessed across two indicators (speaking and listening), "
-                D += DescribeSkillRestults(skill.ToLower, Part1, Part2, Bench)
+                D += DescribeSkillResults(skill.ToLower, Part1, Part2, Bench)
                 Return D
             Case "Numeracy"
                 Dim Bench As Int16 = FrmBenchmarks.BenchmarkSummary(4)
@@ -2490,7 +2488,7 @@ PageFooter:
                 Dim Part2 As Short = ResultScores(10)
                 Dim Part3 As Short = ResultScores(11)
                 D &= $"{vbNewLine}{vbNewLine}Numeracy is assessed across three indicators (see below), "
-                D += DescribeNumeracyRestults(Part1, Part2, Part3, Bench)
+                D += DescribeNumeracyResults(Part1, Part2, Part3, Bench)
                 Return D
             Case "Digital Literacy"
                 Dim Bench As Int16 = FrmBenchmarks.BenchmarkSummary(5)
@@ -2503,7 +2501,7 @@ PageFooter:
                 Dim Part1 As Short = ResultScores(12)
                 Dim Part2 As Short = ResultScores(13)
                 D &= $"{vbNewLine}{vbNewLine}Digital literacy is assessed across two indicators (see below), "
-                D += DescribeSkillRestults(skill.ToLower, Part1, Part2, Bench)
+                D += DescribeSkillResults(skill.ToLower, Part1, Part2, Bench)
                 Return D
             Case Else
                 Return ""
@@ -2515,7 +2513,7 @@ PageFooter:
     ''' score" and "not assessed" count as the same result when deciding whether both indicators
     ''' agree.
     ''' </summary>
-    Public Shared Function DescribeSkillRestults(skillname As String, s1 As String, s2 As String, bm As Int16)
+    Public Shared Function DescribeSkillResults(skillname As String, s1 As String, s2 As String, bm As Int16)
         Dim Txt As String = LvlToTxt(s1)
         Dim Txt2 As String = LvlToTxt(s2)
         Dim Result As String
@@ -2580,7 +2578,7 @@ PageFooter:
         Return Result
     End Function
 
-    Public Shared Function DescribeNumeracyRestults(s1 As String, s2 As String, s3 As String, bm As Int16)
+    Public Shared Function DescribeNumeracyResults(s1 As String, s2 As String, s3 As String, bm As Int16)
         Dim Txt As String = LvlToTxt(s1)
         Dim Txt2 As String = LvlToTxt(s2)
         Dim Txt3 As String = LvlToTxt(s3)
@@ -2674,9 +2672,9 @@ PageFooter:
     ''' Only indexes 0 to 4 are compared, so digital literacy is left out of this summary. Skills
     ''' with a zero benchmark are ignored, and with no benchmarks at all the result is empty.
     ''' </summary>
-    Public Shared Function WriteDiscrepency() As String
-        Dim sArr As Int16() = SimpifyResults()
-        Dim Scor As String() = {"Learning", "Reading", "Writing", "Oral Communication", "Numeracy", "Digital Literacy"}
+    Public Shared Function WriteDiscrepancy() As String
+        Dim sArr As Int16() = SimplifyResults()
+        Dim SkillNames As String() = {"Learning", "Reading", "Writing", "Oral Communication", "Numeracy", "Digital Literacy"}
 
         Dim AboveBenchmark As New List(Of String)
         Dim BelowBenchmark As New List(Of String)
@@ -2685,9 +2683,9 @@ PageFooter:
             Dim b As Int16 = FrmBenchmarks.BenchmarkSummary(i)
             If b = 0 Then Continue For 'DON'T WORRY ABOUT BENCHMARKS THAT AREN'T NEEDED
             If b > sArr(i) Then 'INSUFFICIENT. NOT REACHED BENCHMARK LEVEL
-                BelowBenchmark.Add(Scor(i))
+                BelowBenchmark.Add(SkillNames(i))
             Else 'REACHED BENCHMARK LEVEL
-                AboveBenchmark.Add(Scor(i))
+                AboveBenchmark.Add(SkillNames(i))
             End If
         Next
 
@@ -2732,12 +2730,12 @@ PageFooter:
     ''' Expects at least six "|"-separated integers in skill order; fewer fields or a non-number
     ''' throws.
     ''' </summary>
-    Public Shared Function SimpifyResults() As Int16()
-        Dim i As String() = LLN4U.SimplifyResults(ResultScores).Split("|")
+    Public Shared Function SimplifyResults() As Int16()
+        Dim Parts As String() = LLN4U.SimplifyResults(ResultScores).Split("|")
 
         Dim sArr(5) As Int16
         For s As Integer = 0 To 5
-            sArr(s) = Int16.Parse(i(s))
+            sArr(s) = Int16.Parse(Parts(s))
         Next
         Return sArr
     End Function
@@ -2769,17 +2767,17 @@ PageFooter:
         Dim ActivityImages As New List(Of Image)
         Dim ActivityTexts As New List(Of String)
 
-        For Each Section1Ass As Object() In History
-            If Section1Ass(5) = mode Then
+        For Each Attempt As Object() In History
+            If Attempt(5) = mode Then
 
-                Dim CurrentImage As Image = Section1Ass(4)
+                Dim CurrentImage As Image = Attempt(4)
                 Dim ImgMeasurements As Int32 = CurrentImage.Width + CurrentImage.Height
 
                 ' Entries whose image width plus height is 34 are left out together with their
                 ' text, so the two arrays stay index-aligned.
                 If ImgMeasurements <> 34 Then 'REMOVE WHITE IMAGES
                     ActivityImages.Add(CurrentImage)
-                    ActivityTexts.Add(WriteResultTxt(Section1Ass))
+                    ActivityTexts.Add(WriteResultTxt(Attempt))
                 End If
 
             End If
@@ -3095,7 +3093,7 @@ PageFooter:
         HistInd = History.FindIndex(Function(h) h(4) Is BottomImage)
         'GET IMAGE PATH
         Dim ResultPasser As Boolean = History(HistInd)(1)
-        Dim CornerPath As Bitmap = Image.FromStream(IO.File.OpenRead($"{LLN4U.Root}\content\section3\img\{GetCorrectionMark(ResultPasser)}.png"))
+        Dim CornerMark As Bitmap = Image.FromStream(IO.File.OpenRead($"{LLN4U.Root}\content\section3\img\{GetCorrectionMark(ResultPasser)}.png"))
 
         Dim NewImage = New Bitmap(BottomImage.Width, BottomImage.Height)
         Dim NewImageW As Double
@@ -3120,7 +3118,7 @@ PageFooter:
             'CREATE PNG WITH OVERLAY
             'USE THE BASE IMAGE AND GRAPHIC
             ImagePngFusion.DrawImage(BottomImage, New Point(0, 0))
-            ImagePngFusion.DrawImage(CornerPath, New Rectangle(NewImageX, NewImageY, NewImageW, NewImageH))
+            ImagePngFusion.DrawImage(CornerMark, New Rectangle(NewImageX, NewImageY, NewImageW, NewImageH))
         End Using
 
         Return NewImage
@@ -3129,10 +3127,10 @@ PageFooter:
     'SHIFT MARK LEFT IF IT CLASHES WITH AXMARKER
     Public Shared Function IsMarkerShifted(HistInd As Short) As Double
         ' Shifts only for level -2, activity 1 and indicator 6 (History indexes 2, 0 and 3).
-        Dim y As Short = CShort(History(HistInd)(3))
-        Dim x As Short = CShort(History(HistInd)(2))
-        Dim a As Short = CShort(History(HistInd)(0))
-        Return If(x = -2 And a = 1 AndAlso y = 6, 0.2, 0.0)
+        Dim Ind As Short = CShort(History(HistInd)(3))
+        Dim Lvl As Short = CShort(History(HistInd)(2))
+        Dim Act As Short = CShort(History(HistInd)(0))
+        Return If(Lvl = -2 And Act = 1 AndAlso Ind = 6, 0.2, 0.0)
     End Function
 
     Public Shared Function GetCorrectionMark(passed As Boolean) As String
