@@ -82,7 +82,7 @@ SkillsSection:
             Next
 
 GetScores:
-            Dim SimpleScores() As Short = SimpifyResults()
+            Dim SimpleScores() As Short = SimplifyResults()
             ' The summary must be imported before BenchmarkSummary is read on the next line.
             FrmBenchmarks.ImportBenchmarkSummary()
             Dim BenchmarkScores() As Short = FrmBenchmarks.BenchmarkSummary
@@ -126,7 +126,7 @@ Draw:
         DrawSpikyProfile = spiky
     End Function
 
-    Public Shared Function SimpifyResults() As Short()
+    Public Shared Function SimplifyResults() As Short()
         ' Expects at least six pipe-separated numeric fields in skill order. Fewer fields, or a
         ' field that is not a number, makes this throw.
         Dim Simple() As String = LLN4U.SimplifyResults(LLN4U.ResultScores).Split("|"c)
@@ -134,7 +134,7 @@ Draw:
         For n = 0 To 5
             ShortVer(n) = Short.Parse(Simple(n))
         Next
-        SimpifyResults = ShortVer
+        SimplifyResults = ShortVer
     End Function
 
     Public Shared Function GetBlockColour([ref] As Short, rect As Rectangle) As Drawing2D.LinearGradientBrush
