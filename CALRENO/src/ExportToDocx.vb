@@ -173,7 +173,7 @@ Public Class ExportToDocx
                         ' Notes are flattened to one line. Replace runs once, so four spaces
                         ' become two rather than one.
                         Dim notes As String = Report.UniqueActivitiesLbl(ctr).Replace(vbCr, "").Replace(vbLf, "").Replace("  ", " ")
-                        document = MakeActivityTable(Report.OverlayImage(CType(Report.UniqueActivitiesImg(ctr), Bitmap), CShort(ctr)), document, ActivityHeading, notes)
+                        document = MakeActivityTable(Report.OverlayImage(CType(Report.UniqueActivitiesImg(ctr), Bitmap)), document, ActivityHeading, notes)
                         prg.Value += 1
                     Next
                 End If

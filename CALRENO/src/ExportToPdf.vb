@@ -481,7 +481,7 @@ Public Class ExportToPdf
     Public Shared Function ActivityImage(type As String, x As Integer) As Bitmap
         Select Case type
             Case Is = "Activity"
-                Return Report.OverlayImage(Report.UniqueActivitiesImg(x), x)
+                Return Report.OverlayImage(Report.UniqueActivitiesImg(x))
             Case Else
                 Return Report.UniqueActivitiesImg(x)
         End Select

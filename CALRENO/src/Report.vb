@@ -873,7 +873,7 @@ Public Class Report
                             pageNo += 1
                             Exit Do
                         End If
-                        Dim ActivityImg As Image = OverlayImage(UniqueActivitiesImg(CActivity), CActivity)
+                        Dim ActivityImg As Image = OverlayImage(UniqueActivitiesImg(CActivity))
                         If Greyscale Then ActivityImg = BlackAndWhite(ActivityImg)
                         Dim ImShRec As Rectangle = New Rectangle(PageBottom, YPos, PrintContentWidth, ImShHt)
                         e.Graphics.DrawImage(ActivityImg, ImShRec)
@@ -3087,10 +3087,10 @@ PageFooter:
     End Function
 
     'Image overlaid on a template
-    Public Shared Function OverlayImage(BottomImage As Bitmap, HistInd As Short) As Bitmap
-        ' Callers pass the place in UniqueActivitiesImg, which leaves out other sections and blank
-        ' images; the mark comes from the History row that holds this picture.
-        HistInd = History.FindIndex(Function(h) h(4) Is BottomImage)
+    Public Shared Function OverlayImage(BottomImage As Bitmap) As Bitmap
+        ' The mark comes from the History row that holds this picture: a place in
+        ' UniqueActivitiesImg, which leaves out other sections and blank images, is not that row.
+        Dim HistInd As Short = History.FindIndex(Function(h) h(4) Is BottomImage)
         'GET IMAGE PATH
         Dim ResultPasser As Boolean = History(HistInd)(1)
         Dim CornerMark As Bitmap = Image.FromStream(IO.File.OpenRead($"{LLN4U.Root}\content\section3\img\{GetCorrectionMark(ResultPasser)}.png"))
